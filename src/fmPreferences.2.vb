@@ -8,7 +8,7 @@ Imports System.Reflection
 Partial Public Class fmPreferences
     Inherits System.Windows.Forms.Form
 
-    Private Sub expaccountchbox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub expaccountchbox_CheckedChanged(sender As Object, e As EventArgs) Handles cbExpAccount.CheckedChanged
         If cbExpAccount.Checked Then
             ucbExpAccount.Enabled = True
         Else
@@ -18,7 +18,7 @@ Partial Public Class fmPreferences
         End If
     End Sub
 
-    Private Sub classchbox_CheckedChanged_1(sender As Object, e As EventArgs)
+    Private Sub classchbox_CheckedChanged_1(sender As Object, e As EventArgs) Handles classchbox.CheckedChanged
         If classchbox.Checked Then
             ucbClass.Enabled = True
         Else
@@ -124,7 +124,7 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbPayee_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbPayee_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbPayee.FilterRow
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         ' Case-insensitive substring match on FullName, so typing "fuel" keeps "Auto:Fuel". Empty
         ' text keeps every row, because Contains("") is True.
@@ -135,7 +135,7 @@ Partial Public Class fmPreferences
         End If
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
-    Private Sub ucbClass_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbClass_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbClass.FilterRow
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         If e.Row.Cells("FullName").Value.ToString.ToUpper.Contains(ucbClass.Text.ToUpper) Then
             e.RowFilteredOut = False
@@ -147,7 +147,7 @@ Partial Public Class fmPreferences
     ''' <summary>
     ''' Matches against the income account's text only.
     ''' </summary>
-    Private Sub ucbAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbIncAccount.FilterRow
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         If e.Row.Cells("FullName").Value.ToString.ToUpper.Contains(ucbIncAccount.Text.ToUpper) Then
             e.RowFilteredOut = False
@@ -157,7 +157,7 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbAccount_LostFocus(sender As Object, e As EventArgs)
+    Private Sub ucbAccount_LostFocus(sender As Object, e As EventArgs) Handles ucbIncAccount.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         Dim ListView1 As New DataView(AcctList)
         ' FilterSafeString escapes the typed text before it goes into the filter expression. No
@@ -174,7 +174,7 @@ Partial Public Class fmPreferences
         End If
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
-    Private Sub ucbClass_LostFocus(sender As Object, e As EventArgs)
+    Private Sub ucbClass_LostFocus(sender As Object, e As EventArgs) Handles ucbClass.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         Dim ListView1 As New DataView(ClassList)
         ListView1.RowFilter = "FullName like '" & FilterSafeString(ucbClass.Text) & "'"
@@ -188,7 +188,7 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbPayee_LostFocus(sender As Object, e As EventArgs)
+    Private Sub ucbPayee_LostFocus(sender As Object, e As EventArgs) Handles ucbPayee.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         Dim ListView1 As New DataView(PayeeList)
         ListView1.RowFilter = "FullName like '" & FilterSafeString(ucbPayee.Text) & "'"
@@ -201,7 +201,7 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ClassNoRB_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ClassNoRB_CheckedChanged(sender As Object, e As EventArgs) Handles ClassNoRB.CheckedChanged
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         ' Choosing No turns class entry off completely, with the checkbox unticked and disabled.
         If ClassNoRB.Checked Then

@@ -43,7 +43,7 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub ubClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubClose.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
         ' This closes without saving and without resetting the controls to the stored settings.
         Me.Hide()
@@ -54,7 +54,7 @@ Partial Public Class fmPreferences
     ''' Copies every control into CurrentSettings and My.Settings, saves the user settings, then the
     ''' import settings and data map file, refreshes displays, and hides the form.
     ''' </summary>
-    Private Sub ubSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ubSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ubSave.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
         Try
             'save date format
@@ -359,7 +359,7 @@ Partial Public Class fmPreferences
         e.Cancel = True
         Logger.log.Debug("Exit:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
     End Sub
-    Private Sub ImportBrowseBtn_Click(sender As Object, e As EventArgs)
+    Private Sub ImportBrowseBtn_Click(sender As Object, e As EventArgs) Handles ImportBrowseBtn.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
         ' The path changes only on OK. It is not persisted until Save is clicked.
         If (DataMapFolderDlg.ShowDialog() = DialogResult.OK) Then
@@ -372,7 +372,7 @@ Partial Public Class fmPreferences
     ''' Unchecking clears the text so a stale payee is not shown. Checking again re-enables the
     ''' combo but does not restore the old value.
     ''' </summary>
-    Private Sub payeecbox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub payeecbox_CheckedChanged(sender As Object, e As EventArgs) Handles payeecbox.CheckedChanged
         If payeecbox.Checked Then
             ucbPayee.Enabled = True
         Else
@@ -384,7 +384,7 @@ Partial Public Class fmPreferences
     ''' <summary>
     ''' Despite the name, this handles only the income account checkbox and combo.
     ''' </summary>
-    Private Sub accountchbox_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub accountchbox_CheckedChanged(sender As Object, e As EventArgs) Handles cbIncAccount.CheckedChanged
         If cbIncAccount.Checked Then
             ucbIncAccount.Enabled = True
         Else
