@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.IO
 
-Imports ZSI_Frameworks.CommonClasses
+Imports EVRETIX_Frameworks.CommonClasses
 Imports AuditLog
 
 Public Class fmauditlog

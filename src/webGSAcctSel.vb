@@ -1,4 +1,4 @@
-Imports ZSI_Frameworks.CommonClasses
+Imports EVRETIX_Frameworks.CommonClasses
 
 ''' <summary>
 ''' Dialog that loads the account selection page and sizes itself to the page once it has loaded.

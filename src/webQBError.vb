@@ -1,4 +1,4 @@
-Imports ZSI_Frameworks.CommonClasses
+Imports EVRETIX_Frameworks.CommonClasses
 
 ''' <summary>
 ''' Dialog that shows the access error page and reports the user's choice through DialogResult.
