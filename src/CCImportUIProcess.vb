@@ -50,9 +50,8 @@ Module CCImportUIProcess
 
     Public ReadOnly Property CurrentSettings As ImportSettingsRow
         Get
-            ' Indexes the settings table by GConfigFileID as a row position, not by ConfigID. It
-            ' does not return _CurrentSettings.
-            Return GSettingsFile(GConfigFileID)
+            ' The row InitializeConfigSettings found by ConfigID.
+            Return _CurrentSettings
         End Get
     End Property
 
@@ -611,21 +610,9 @@ Module CCImportUIProcess
             GImportNbr = 0
             GTransactionNbr = 0
 
-            Dim qiffiletype As BankAcctCommon.QIFDateFormat
-
-            ' Any other value, including the "0" written by InitializeConfigSettings, leaves
-            ' qiffiletype at the enum's zero default.
-            Select Case CurrentSettings.QIFFormat
-                Case "LOCAL"
-                    qiffiletype = BankAcctCommon.QIFDateFormat.LocalSetting
-                Case "SA"
-                    qiffiletype = BankAcctCommon.QIFDateFormat.ZA
-                Case "US"
-                    qiffiletype = BankAcctCommon.QIFDateFormat.US
-                Case "UK"
-                    qiffiletype = BankAcctCommon.QIFDateFormat.UK
-                Case Else
-            End Select
+            ' QIFFormat holds the enum's digit as ubSave_Click writes it; "0", the default, is the
+            ' machine's own date order.
+            Dim qiffiletype As BankAcctCommon.QIFDateFormat = Val(CurrentSettings.QIFFormat)
 
             GImportProvider = New BankAccount.BankAccountTransactions(iQBAcctName, iFileName, CommonStructs.ImportType.TYPE_CC, qiffiletype, csvexcelfileformat, True)
 

@@ -265,7 +265,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & Reflection.MethodInfo.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub SelectBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SelectBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectTransactions.Click
         Logger.log.Debug("Enter:" & Reflection.MethodInfo.GetCurrentMethod.Name)
 
         ' The button caption is the toggle state, so the caption text must stay exactly "Deselect

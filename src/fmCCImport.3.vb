@@ -18,7 +18,7 @@ Partial Public Class fmCCImport
 
 #Region "Import Transactions"
 
-    Private Sub AddtoRegisterBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddtoRegisterBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddtoQB.Click
         Dim TransactionsRow As BankTransactionsRow
         Dim AttemptNbr As Integer = 0
         Dim ImportNbr As Integer = 0
@@ -37,7 +37,7 @@ Partial Public Class fmCCImport
         Dim doNotExit As Boolean = False
 
         'For the demo limit how many imports they can do
-        If (CCImportUIProcess.GDemoImpNbr >= 5) And StartUp.ShowDemo Then
+        If (StartUp.GDemoImportNbr >= 5) And StartUp.ShowDemo Then
             MsgBox("The demo only allows you to import 5 transactions per session." & ControlChars.Cr &
                        ControlChars.Cr & "Please purchase to import unlimited transaction imports per session.", MsgBoxStyle.Information, "Informational")
             Exit Sub
@@ -257,10 +257,10 @@ Partial Public Class fmCCImport
             Application.DoEvents()
             ' This checks the session total including this run, so it stops as soon as five
             ' imports are reached, e.g. 3 earlier plus 2 now gives 5 > 4.
-            If (ImportNbr + CCImportUIProcess.GDemoImpNbr) > 4 And StartUp.ShowDemo Then
+            If (ImportNbr + StartUp.GDemoImportNbr) > 4 And StartUp.ShowDemo Then
                 MsgBox("The demo only allows you to import 5 transactions or set clearing status per session." & ControlChars.Cr &
                                ControlChars.Cr & "Please purchase to import unlimited transactions per session.", MsgBoxStyle.Information, "Informational")
-                CCImportUIProcess.GDemoImpNbr = ImportNbr + CCImportUIProcess.GDemoImpNbr
+                StartUp.GDemoImportNbr = ImportNbr + StartUp.GDemoImportNbr
                 Me.ImportNbrLbl.Text = CCImportUIProcess.GImportNbr
                 Exit While
             End If
@@ -273,7 +273,7 @@ Partial Public Class fmCCImport
         End While
         ' Adds this run's imports to the session count that the demo gate at the start of the next
         ' click reads.
-        CCImportUIProcess.GDemoImpNbr = ImportNbr + CCImportUIProcess.GDemoImpNbr
+        StartUp.GDemoImportNbr = ImportNbr + StartUp.GDemoImportNbr
         Dim RowCount As Integer = Me.ugImportTransactions.Rows.Count
         Dim RowNbr As Integer = 0
         Dim DelRowNbr As Integer = 0
@@ -295,7 +295,7 @@ Partial Public Class fmCCImport
 
         ImportStatusForm.FormLbl.Text = "Import Completed"
         ' Clock.gif must sit in the application directory; FromFile throws if it is missing.
-        ImportStatusForm.PicBox_Drawing.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Clock.gif")
+        ImportStatusForm.PicBox_Drawing.Image = System.Drawing.Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Clock.gif"))
         ImportStatusForm.CloseBtn.Text = "Close"
         ImportStatusForm.CloseBtn.Visible = True
         CCImportUIProcess.Bills = Nothing

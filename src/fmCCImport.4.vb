@@ -1,4 +1,4 @@
-Imports ZSI_Frameworks.CommonClasses
+Imports EVRETIX_Frameworks.CommonClasses
 Imports QBClass
 Imports QBOProvider
 Imports AcctSoftFactory
@@ -183,7 +183,7 @@ Partial Public Class fmCCImport
     End Sub
 
 
-    Private Sub ugImportTransactions_BeforeExitEditMode(sender As Object, e As Infragistics.Win.UltraWinGrid.BeforeExitEditModeEventArgs)
+    Private Sub ugImportTransactions_BeforeExitEditMode(sender As Object, e As Infragistics.Win.UltraWinGrid.BeforeExitEditModeEventArgs) Handles ugImportTransactions.BeforeExitEditMode
         ' Before leaving the column, verify that the Payee is contained in QuickBooks.
         Logger.log.Debug("Enter:" & Reflection.MethodBase.GetCurrentMethod().Name)
         ' An empty cell skips the check, so a blank value is always accepted.
@@ -247,7 +247,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ugImportTransactions_AfterHeaderCheckStateChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterHeaderCheckStateChangedEventArgs)
+    Private Sub ugImportTransactions_AfterHeaderCheckStateChanged(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterHeaderCheckStateChangedEventArgs) Handles ugImportTransactions.AfterHeaderCheckStateChanged
         Logger.log.Debug("Enter:" & Reflection.MethodBase.GetCurrentMethod().Name)
         ' The header checkbox selects all transactions when checked and clears them in any other
         ' state.
@@ -259,7 +259,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ugImportTransactions_BeforeRowActivate(sender As Object, e As Infragistics.Win.UltraWinGrid.RowEventArgs)
+    Private Sub ugImportTransactions_BeforeRowActivate(sender As Object, e As Infragistics.Win.UltraWinGrid.RowEventArgs) Handles ugImportTransactions.BeforeRowActivate
         Logger.log.Debug("Enter:" & Reflection.MethodBase.GetCurrentMethod().Name)
 
         ' Until setup is complete, or while a row has no status, activating a row only clears

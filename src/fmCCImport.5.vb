@@ -21,7 +21,7 @@ Partial Public Class fmCCImport
     ''' CustomerJob, TranClass, ItemRef, Amount, Memo, TranDate, RefNo, TranType, Billable and
     ''' Status. A missing key throws here.
     ''' </summary>
-    Private Sub ugImportTransactions_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub ugImportTransactions_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ugImportTransactions.InitializeLayout
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
         e.Layout.Bands(0).Columns("Payee").AutoCompleteMode = AutoCompleteMode.SuggestAppend
@@ -98,7 +98,7 @@ Partial Public Class fmCCImport
     ''' Keeps payee entries whose FullName contains the text in the active import cell, ignoring
     ''' case. With no active cell the row's filter state is left as it is.
     ''' </summary>
-    Private Sub ucdPayee_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucdPayee_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbPayee.FilterRow
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         If _InitComplete Then
             If ugImportTransactions.ActiveCell Is Nothing Then
@@ -115,7 +115,7 @@ Partial Public Class fmCCImport
     ''' With ShowAcctNbr on, an account also stays visible when its AccountNumber contains the typed
     ''' text. So typing digits finds accounts by number as well as by name.
     ''' </summary>
-    Private Sub ucbAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbAccounts.FilterRow
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         If _InitComplete Then
             If ugImportTransactions.ActiveCell Is Nothing Then
@@ -137,7 +137,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub ucbClass_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbClass_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbClass.FilterRow
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         If _InitComplete Then
             If ugImportTransactions.ActiveCell Is Nothing Then
@@ -155,7 +155,7 @@ Partial Public Class fmCCImport
     ''' Same rule as the account filter. It reads an AccountNumber cell, so the customer list must
     ''' carry that column when ShowAcctNbr is on.
     ''' </summary>
-    Private Sub ucbCustomersJobs_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs)
+    Private Sub ucbCustomersJobs_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbCustomersJobs.FilterRow
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         If _InitComplete Then
             If ugImportTransactions.ActiveCell Is Nothing Then
@@ -215,7 +215,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub ugQBData_AfterRowUpdate(sender As Object, e As Infragistics.Win.UltraWinGrid.RowEventArgs)
+    Private Sub ugQBData_AfterRowUpdate(sender As Object, e As Infragistics.Win.UltraWinGrid.RowEventArgs) Handles ugQBData.AfterRowUpdate
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         ' Moves an edited row to its place under the current sort. Without this it stays where it
         ' was until the grid is re-sorted.
@@ -226,13 +226,13 @@ Partial Public Class fmCCImport
     ''' <summary>
     ''' Uses the same currency format as the import grid so amounts on both sides look alike.
     ''' </summary>
-    Private Sub ugQBData_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub ugQBData_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles ugQBData.InitializeLayout
         e.Layout.Bands(0).Columns("Amount").Format = "c"
     End Sub
 
 #Region "Context Menu"
 
-    Private Sub ugImportTransactions_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ugImportTransactions_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ugImportTransactions.MouseDown
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
         'Get information if popup menu is invoked over a cell.
@@ -336,7 +336,7 @@ Partial Public Class fmCCImport
     ''' After a payee is picked, fills the row's Account from that payee's prefill. An empty prefill
     ''' leaves any account already set. ActiveCell must not be Nothing here.
     ''' </summary>
-    Private Sub ucbPayee_AfterCloseUp(sender As Object, e As EventArgs)
+    Private Sub ucbPayee_AfterCloseUp(sender As Object, e As EventArgs) Handles ucbPayee.AfterCloseUp
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
         Dim objAccount As String
 

@@ -74,7 +74,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub btnClearingStatus_Click(sender As Object, e As EventArgs)
+    Private Sub btnClearingStatus_Click(sender As Object, e As EventArgs) Handles btnClearingStatus.Click
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         Dim AcctSoftIDS() As String
 
@@ -87,7 +87,7 @@ Partial Public Class fmCCImport
                 AcctSoftIDS = QBRow.Cells("AcctSoftID").Value.ToString.Split(","c)
                 For n As Integer = 0 To AcctSoftIDS.Length - 1
                     CCImportUIProcess.SetClearStatus(AcctSoftIDS(n), CurrentSettings.CleaingStatus)
-                    GDemoImpNbr += 1
+                    GDemoImportNbr += 1
                     UpdateCNbr += 1
                 Next
             End If
@@ -221,7 +221,7 @@ Partial Public Class fmCCImport
     End Sub
 
 
-    Private Sub btnFilterImport_Click(sender As Object, e As EventArgs)
+    Private Sub btnFilterImport_Click(sender As Object, e As EventArgs) Handles btnFilterImport.Click
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         fmFilterTransactions.TopLevel = True
         fmFilterTransactions.Show()
@@ -293,11 +293,11 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbCCAccts_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs)
+    Private Sub ucbCCAccts_InitializeLayout(sender As Object, e As InitializeLayoutEventArgs) Handles ucbCCAccts.InitializeLayout
         ucbCCAccts.DisplayLayout.AutoFitStyle = AutoFitStyle.ExtendLastColumn
     End Sub
 
-    Private Sub ucbCCAccts_RowSelected(sender As Object, e As RowSelectedEventArgs)
+    Private Sub ucbCCAccts_RowSelected(sender As Object, e As RowSelectedEventArgs) Handles ucbCCAccts.RowSelected
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         If _InitComplete Then
             ' Reloads ledger transactions for the chosen account over QBStartDate to QBEndDate.
@@ -328,7 +328,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucQBFilter_RowSelected(sender As Object, e As RowSelectedEventArgs)
+    Private Sub ucQBFilter_RowSelected(sender As Object, e As RowSelectedEventArgs) Handles ucQBFilter.RowSelected
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         If _InitComplete Then
             FilterQBTransactions()
@@ -428,16 +428,16 @@ Partial Public Class fmCCImport
     End Sub
 
 
-    Private Sub tsmSplit_Click(sender As Object, e As EventArgs)
+    Private Sub tsmSplit_Click(sender As Object, e As EventArgs) Handles tsmSplit.Click
         SplitTransaction()
     End Sub
 
-    Private Sub tsmAddAlias_Click(sender As Object, e As EventArgs)
+    Private Sub tsmAddAlias_Click(sender As Object, e As EventArgs) Handles tsmAddAlias.Click
         AddAlias()
     End Sub
 
 
-    Private Sub tsmEditAlias_Click(sender As Object, e As EventArgs)
+    Private Sub tsmEditAlias_Click(sender As Object, e As EventArgs) Handles tsmEditAlias.Click
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         Try
             fmAliases.Show()
@@ -448,7 +448,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub tsmSetMatch_Click(sender As Object, e As EventArgs)
+    Private Sub tsmSetMatch_Click(sender As Object, e As EventArgs) Handles tsmSetMatch.Click
         log.Debug("Enter:" + MethodBase.GetCurrentMethod().Name)
         ' The menu caption doubles as the toggle state, so renaming "Set Matched" breaks the
         ' switch.

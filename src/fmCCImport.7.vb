@@ -157,7 +157,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub cmImportTransactions_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmImportTransactions_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmImportTransactions.Opening
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
         If Not _ugImportTransMouseCell Is Nothing Then
@@ -199,11 +199,11 @@ Partial Public Class fmCCImport
         Dim sText As String = ""
     End Sub
 
-    Private Sub tsmiNewFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiNewFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiNewFile.Click
         SelectNewFile()
     End Sub
 
-    Private Sub tsmiExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiExit.Click
 
         ' CloseApplication runs first; Application.Exit then closes all forms and ends the message
         ' loop.
@@ -238,7 +238,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub tsmiAddAlias_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiAddAlias_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiAddAlias.Click
         AddAlias()
     End Sub
 
@@ -249,7 +249,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub tsmiSetMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmiSetMatch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSetMatch.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
         ' Both menu items are given the same text, so the next click goes the opposite way.
         If tsmSetMatch.Text = "Set Matched" Then
@@ -286,15 +286,15 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub tsmiAddVendorCust_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiAddVendorCust_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiAddVendorCust.Click
         AddVendor()
     End Sub
 
-    Private Sub tsmiSplit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiSplit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiSplit.Click
         SplitTransaction()
     End Sub
 
-    Private Sub tsmAssignInvBill_Click(sender As Object, e As EventArgs)
+    Private Sub tsmAssignInvBill_Click(sender As Object, e As EventArgs) Handles tsmAssignInvBill.Click
         AssignBill()
     End Sub
 

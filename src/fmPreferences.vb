@@ -275,13 +275,13 @@ Partial Public Class fmPreferences
             End If
 
             'date format
-            If CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.NoSpecialFormat.ToString Then
+            If CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.NoSpecialFormat.ToString("D") Then
                 DefaultDateRB.Checked = True
-            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.USFormat.ToString Then
+            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.USFormat.ToString("D") Then
                 USFormatRB.Checked = True
-            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.UKFormat.ToString Then
+            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.UKFormat.ToString("D") Then
                 UKFormatRB.Checked = True
-            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.SAFormat.ToString Then
+            ElseIf CurrentSettings.QIFFormat = BankAcctCommon.QIFDateFormat.SAFormat.ToString("D") Then
                 SAFormatRB.Checked = True
             End If
 
@@ -289,14 +289,14 @@ Partial Public Class fmPreferences
             MatchDays.Value = Decimal.Parse(CurrentSettings.MatchRange)
 
             'default the cleared status to Pending for now
-            If CurrentSettings.CleaingStatus = "Pending" Or String.IsNullOrEmpty(CurrentSettings.CleaingStatus) Then
+            If CurrentSettings.CleaingStatus = "1" Or String.IsNullOrEmpty(CurrentSettings.CleaingStatus) Then
                 ' The indexes assume the combo items are ordered non-cleared, pending, cleared. A
                 ' null or empty status selects Pending, and any other stored text leaves the
                 ' current selection unchanged.
                 Cleared_CB.SelectedIndex = 1
-            ElseIf CurrentSettings.CleaingStatus = "NonCleared" Then
+            ElseIf CurrentSettings.CleaingStatus = "0" Then
                 Cleared_CB.SelectedIndex = 0
-            ElseIf CurrentSettings.CleaingStatus = "Cleared" Then
+            ElseIf CurrentSettings.CleaingStatus = "2" Then
                 Cleared_CB.SelectedIndex = 2
             End If
 

@@ -1,0 +1,8 @@
+Public Class ContinueDlg
+
+    Public Sub SetText(ByVal message As String, ByVal checkBoxText As String)
+        lblMessage.Text = message
+        CheckBox.Text = checkBoxText
+    End Sub
+
+End Class
