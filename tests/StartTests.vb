@@ -1,14 +1,20 @@
-''' <summary>The start of the program, as far as the tests can follow it.</summary>
+Imports EVRETIX_Frameworks.CommonClasses
+
+''' <summary>The start of the program, behind the licence step.</summary>
 Public Class StartTests
 
     <Fact>
-    Public Sub SplashShowsTheConfiguredServiceName()
-        Using splash As New fmSplashScreen
-            splash.Show()
-            Application.DoEvents()
-            Assert.Equal(AppConfig.GCCImpConfig.ServiceName, splash.lblServiceName.Text)
-            Assert.NotEqual("", AppConfig.GFIConfig.App_Url_Base)
-        End Using
+    Public Sub StartReachesAccountSelectionWithTheCompanysCreditCardAccounts()
+        TestEnv.Fresh()
+        Dim accounts As New List(Of String)
+        TestEnv.RunProgram(Sub()
+                               For Each r As Infragistics.Win.UltraWinGrid.UltraGridRow In App.Forms.fmAccountSel.ucbCCAccts.Rows
+                                   accounts.Add(CStr(r.Cells("FullName").Value))
+                               Next
+                           End Sub)
+        Assert.Equal({"MasterCard", "Visa Card"}, accounts.OrderBy(Function(a) a).ToArray)
+        ' The first run made the settings row of the configuration.
+        Assert.Equal(1, Configuration.ReadImportSettings(TestEnv.Folder)(0).ConfigID)
     End Sub
 
 End Class
