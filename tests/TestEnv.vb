@@ -93,7 +93,7 @@ Public Module TestEnv
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
             Dim text = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-            Dim button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = Answer)
+            Dim button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = Answer OrElse b.Text.Replace("&", "") = Answer.ToString)
             If button IsNot Nothing Then button.PerformClick() Else f.DialogResult = f.Controls.OfType(Of Button).First.DialogResult
         Next
     End Sub

@@ -21,13 +21,17 @@ Namespace BankAccount
 
         Public Sub New(acctName As String, fileName As String, importType As CommonStructs.ImportType, dateFormat As BankAcctCommon.QIFDateFormat, csvExcelFormatFile As String, creditCard As Boolean)
             _dateFormat = dateFormat
-            Select Case Path.GetExtension(fileName).ToLowerInvariant
-                Case ".qif" : ReadQif(File.ReadAllLines(fileName))
-                Case ".ofx", ".qfx", ".qbo" : ReadOfx(File.ReadAllText(fileName))
-                Case ".csv", ".etx", ".txt" : ReadRows(ReadDelimited(File.ReadAllLines(fileName)), csvExcelFormatFile)
-                Case ".xls", ".xlsx" : ReadRows(ReadSheet(fileName), csvExcelFormatFile)
-                Case Else : Throw New NotSupportedException("Unknown statement file type: " & Path.GetExtension(fileName))
-            End Select
+            Try
+                Select Case Path.GetExtension(fileName).ToLowerInvariant
+                    Case ".qif" : ReadQif(File.ReadAllLines(fileName))
+                    Case ".ofx", ".qfx", ".qbo" : ReadOfx(File.ReadAllText(fileName))
+                    Case ".csv", ".etx", ".txt" : ReadRows(ReadDelimited(File.ReadAllLines(fileName)), csvExcelFormatFile)
+                    Case ".xls", ".xlsx" : ReadRows(ReadSheet(fileName), csvExcelFormatFile)
+                    Case Else : Throw New NotSupportedException("Unknown statement file type: " & Path.GetExtension(fileName))
+                End Select
+            Catch ex As Exception When Not TypeOf ex Is NotSupportedException
+                Throw New InvalidDataException("The file " & Path.GetFileName(fileName) & " could not be read: " & ex.Message, ex)
+            End Try
             For Each r As CommonTables.BankTransactionsRow In _tb
                 If r.Amount < 0 Then
                     _DebitAmt -= r.Amount : _DebitNbr += 1
