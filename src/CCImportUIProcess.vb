@@ -846,7 +846,7 @@ Module CCImportUIProcess
             System.Diagnostics.Process.Start(AppConfig.GFIConfig.FIURL)
         Catch ex As Exception
             log.Error(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
-            MessageBox.Show("Unable to open link to" & AppConfig.GFIConfig.FIName & "(" & AppConfig.GFIConfig.FIURL & ")", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Unable to open link to " & AppConfig.GFIConfig.FIName & " (" & AppConfig.GFIConfig.FIURL & ")", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -973,15 +973,17 @@ Module CCImportUIProcess
     Public Sub ShowInformation(subject As String)
         'Used to display information to the user about a topic defined by subject.  This feature was added in version 13
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+        Dim url As String = ""
         Try
             ' FSPID must be numeric. It and the business ID are zero-padded to four digits, so 7
             ' becomes "0007". A parse failure shows the help error message.
             Dim fspid As Integer = Integer.Parse(AppConfig.GFIConfig.FSPID)
             Dim productname As String = My.Application.Info.ProductName.Replace(" ", "")
-            System.Diagnostics.Process.Start("http://www.software-vendor.example/Help_eZ_Credit_Card_Import.aspx?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000"))
+            url = AppConfig.GFIConfig.App_Url_Base & "Help_eZ_Credit_Card_Import.aspx?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000")
+            System.Diagnostics.Process.Start(url)
         Catch ex As Exception
             log.Error(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
-            MessageBox.Show("Unable to open link to help.", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Unable to open link to help: " & url, "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -1308,14 +1310,16 @@ Module CCImportUIProcess
     ''' <remarks>Added to version 15</remarks>
     Public Sub ShowHome()
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+        Dim url As String = ""
         Try
             Dim fspid As Integer = Integer.Parse(AppConfig.GFIConfig.FSPID)
             Dim productname As String = My.Application.Info.ProductName.Replace(" ", "")
-            System.Diagnostics.Process.Start("http://www.software-vendor.example?product=" + productname + "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000"))
+            url = AppConfig.GFIConfig.App_Url_Base & "?product=" + productname + "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000")
+            System.Diagnostics.Process.Start(url)
 
         Catch ex As Exception
             log.Error(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
-            MessageBox.Show("Unable to open link to help.", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Unable to open link to the home page: " & url, "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -1327,14 +1331,16 @@ Module CCImportUIProcess
     ''' <remarks>Added to version 15</remarks>
     Public Sub ShowHelp(subject As String, helptype As String)
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
+        Dim url As String = ""
         Try
             Dim fspid As Integer = Integer.Parse(AppConfig.GFIConfig.FSPID)
             Dim productname As String = My.Application.Info.ProductName.Replace(" ", "")
-            System.Diagnostics.Process.Start("http://www.software-vendor.example/Help_eZ_Credit_Card_Import.aspx?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000") & "&Type=" & helptype)
+            url = AppConfig.GFIConfig.App_Url_Base & "Help_eZ_Credit_Card_Import.aspx?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000") & "&Type=" & helptype
+            System.Diagnostics.Process.Start(url)
 
         Catch ex As Exception
             log.Error(System.Reflection.MethodBase.GetCurrentMethod().Name, ex)
-            MessageBox.Show("Unable to open link to help.", "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("Unable to open link to help: " & url, "Error Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)

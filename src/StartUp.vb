@@ -87,6 +87,7 @@ Module StartUp
         CCImportUIProcess.InitializeSettings(GConfigFileID)
         If My.Settings.DisplayAcctSelect Then
             Dim accountPage As New webGSAcctSel
+            accountPage.SetURL()
             accountPage.ShowDialog()
         End If
         fmAccountSel.ResetQBData()

@@ -1,13 +1,13 @@
 ' Stand-in for the online services the program reaches over HTTP: the maker's licensing service
 ' (Licensing.vb, always refuses) and QuickBooks Online (OnlineRoutes.vb). Listens on 127.0.0.1 only.
-' Usage: OnlineServices.exe <port>
+' Usage: OnlineServices.exe [port, 8765 as AppConfig.xml names] [company.json, see QBOnline.vb]
 Imports System.IO
 Imports System.Net
 Imports System.Text
 
 Module Program
     Sub Main(args As String())
-        Dim port = If(args.Length > 0, Integer.Parse(args(0)), 8750)
+        Dim port = If(args.Length > 0, Integer.Parse(args(0)), 8765)
         Dim listener As New HttpListener
         listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
         listener.Start()
