@@ -19,7 +19,8 @@ Public Class fmAddAlias
     Public Sub AddRow(ByVal memo As String, ByVal payee As String, ByVal account As String, ByVal tranClass As String, ByVal customer As String)
         tbMemo.Text = memo.Trim
         ucbPayee.Text = payee
-        ucbAccount.Text = account
+        ' A split or bills marker ("-split-", "---Bills Applied---") is no account.
+        ucbAccount.Text = If(account.StartsWith("-"), "", account)
         ucbClass.Text = tranClass
         ucCustomerJob.Text = customer
     End Sub

@@ -86,7 +86,8 @@ Namespace EVRETIX.DataMap
         Public Sub MapTransactions(table As CommonTables.BankTransactionsDataTable)
             If table Is Nothing Then Exit Sub
             For Each t In table
-                If t.Status = "Imported" Then Continue For
+                ' A row holding a split or bills keeps its hand-set payee and marker.
+                If t.Status = "Imported" OrElse t.TranItems <> "" Then Continue For
                 Dim memo = t.Memo.ToUpper
                 For Each a As DataRow In DataMap_TB.Rows
                     If Not a("Memo").ToString.ToUpper.Split("%"c).All(Function(p) memo.Contains(p)) Then Continue For
