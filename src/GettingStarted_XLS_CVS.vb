@@ -87,9 +87,9 @@ Public Class GettingStarted_XLS_CVS
 
     Private Sub CloseForm()
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod().Name)
-        ' Hiding rather than closing keeps the form alive so the caller can still read
-        ' SelectedFormat.
-        Me.Hide()
+        ' Ending the dialog by its result hides it and keeps the form alive so the caller can still
+        ' read SelectedFormat; a bare Hide leaves the other windows disabled under Mono.
+        Me.DialogResult = DialogResult.OK
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod().Name)
     End Sub
 

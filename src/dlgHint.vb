@@ -9,9 +9,9 @@ Public Class dlgHint
 #End Region
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Hide rather than close, so the caller can still read DontShowAgain after the dialog
-        ' returns.
-        Me.Hide()
+        ' Ending the dialog by its result hides it, so the caller can still read DontShowAgain after
+        ' it returns; a bare Hide leaves the other windows disabled under Mono.
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Public Function DontShowAgain() As Boolean

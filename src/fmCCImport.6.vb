@@ -404,6 +404,9 @@ Partial Public Class fmCCImport
                 StartUp.ExitApp = True
             Else
                 CCImportUIProcess.InitializeSettings(StartUp.GConfigFileID)
+                ' The review window's lists come from the company now chosen.
+                ResetQBData()
+                ucbCCAccts.DataSource = CCImportUIProcess.CCAcctList
                 AcctList = CCImportUIProcess.GetCCAccts
                 fmAccountSel.ucbCCAccts.DataSource = AcctList
                 ' A single credit card account is preselected.
