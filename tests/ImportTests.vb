@@ -83,7 +83,7 @@ Public Class ImportTests
                                Assert.Equal("Matched", Row("SHELL OIL 1234").Cells("Status").Value)
                                Assert.Equal("Unmatched", Row("CORNER CAFE 77").Cells("Status").Value)
                                Assert.Equal({"3", "1", "0"}, {Import.TransNbrLbl.Text, Import.MatchedNbrLbl.Text, Import.ImportNbrLbl.Text})
-                               Assert.Equal({"1", 150D.ToString("C2"), "2", 1069.07D.ToString("C2")}, {Import.Lbl_CNbr.Text, Import.Lbl_CA.Text, Import.Lbl_DN.Text, Import.Lbl_DA.Text})
+                               Assert.Equal({"1", 150D.ToString("C2"), "2", (-1069.07D).ToString("C2")}, {Import.Lbl_CNbr.Text, Import.Lbl_CA.Text, Import.Lbl_DN.Text, Import.Lbl_DA.Text})
                                Assert.Equal(#1/4/2024#.ToShortDateString, Import.lblstartdate.Text)
                            End Sub)
         Assert.Empty(TestEnv.Messages)
@@ -157,6 +157,7 @@ Public Class ImportTests
         TestEnv.Fresh()
         TestEnv.RunProgram(Sub()
                                Review("visa.qif")
+                               Dim debits = Import.Lbl_DA.Text
                                Import.btnFilterImport.PerformClick()
                                Dim filter = App.Forms.fmFilterTransactions
                                filter.tbDescription.Text = "shell,staples"
@@ -165,7 +166,7 @@ Public Class ImportTests
                                Assert.Equal({"2", "1", "Yes"}, {Import.TransNbrLbl.Text, Import.MatchedNbrLbl.Text, Import.lblImportFilter.Text})
                                Import.btnFilterImport.PerformClick()
                                filter.btnClearFilter.PerformClick()
-                               Assert.Equal({"4", "No"}, {Import.TransNbrLbl.Text, Import.lblImportFilter.Text})
+                               Assert.Equal({"4", "No", debits}, {Import.TransNbrLbl.Text, Import.lblImportFilter.Text, Import.Lbl_DA.Text})
 
                                Press(Import.ugImportTransactions, Row("SHELL OIL 1234"), MouseButtons.Left)
                                Import.ucQBFilter.Value = "Transaction Amount"
