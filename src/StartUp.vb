@@ -84,7 +84,14 @@ Module StartUp
             GConfigFileID = CInt(active(0)("GroupID"))
             GDataMapper.ReadDataMapFile(CStr(GConfigFileID))
         End If
-        CCImportUIProcess.InitializeSettings(GConfigFileID)
+        ' InitializeSettings logs why QuickBooks was not reached (the user aborted, or it failed twice);
+        ' cancelling a new configuration's company leaves no provider. Either way the program ends.
+        Try
+            CCImportUIProcess.InitializeSettings(GConfigFileID)
+        Catch
+            Return
+        End Try
+        If CCImportUIProcess.GAcctSoftProvider Is Nothing Then Return
         If My.Settings.DisplayAcctSelect Then
             Dim accountPage As New webGSAcctSel
             accountPage.SetURL()
@@ -92,6 +99,8 @@ Module StartUp
         End If
         fmAccountSel.ResetQBData()
         Application.Run(fmAccountSel)
+        ' Mono's Application.Exit raises no FormClosed, so the QuickBooks session is closed here.
+        CCImportUIProcess.GAcctSoftProvider?.Dispose()
     End Sub
 
 End Module

@@ -21,6 +21,9 @@ Public Class fmauditlog
 
         lblfilter.ForeColor = Color.FromArgb(AppConfig.GFIConfig.SectionLblFontColor)
         lblfilter.BackColor = Color.FromArgb(AppConfig.GFIConfig.SectionLblBGColor)
+        ' The grid's handle is made before binding: Mono makes the columns again, all shown, when
+        ' it is made later.
+        Dim gridHandle = AuditLog_DGV.Handle
 
         LoadAuditLog()
 

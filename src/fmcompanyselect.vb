@@ -53,11 +53,9 @@ Public Class fmcompanyselect
             StartUp.GConfigFileID = -1
             Me.Close()
         Else
+            ' Cancel_Button has no DialogResult of its own (a modal form closes as soon as one is set),
+            ' so the dialog stays open and a company can still be picked.
             Me.Visible = True
-            ' The designer gives Cancel_Button a DialogResult of Cancel, and the form receives it
-            ' before this handler runs. Resetting it to None keeps the dialog open so a company
-            ' can still be picked.
-            Me.DialogResult = DialogResult.None
         End If
 
     End Sub

@@ -93,8 +93,9 @@ Public Module TestEnv
         For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
             Dim text = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-            Dim button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = Answer OrElse b.Text.Replace("&", "") = Answer.ToString)
-            If button IsNot Nothing Then button.PerformClick() Else f.DialogResult = f.Controls.OfType(Of Button).First.DialogResult
+            ' Mono's OK, Yes and No buttons carry no DialogResult: they are found by their text too.
+            Dim buttons = f.Controls.OfType(Of Button)
+            Call If(buttons.FirstOrDefault(Function(b) b.DialogResult = Answer OrElse b.Text.Replace("&", "") = Answer.ToString), buttons.First).PerformClick()
         Next
     End Sub
 
