@@ -24,6 +24,8 @@ Public Module TestEnv
         AppSettings.Settings.SharedDataPath = Folder
         AppSettings.Settings.DisplayAcctSelect = False
         AppSettings.Settings.DisplaygsReview = False
+        AppSettings.Settings.QBMapping = True
+        AppSettings.Settings.ShareQBO = False
         StartUp._MyAppDataPath = Folder
         StartUp.ShowDemo = False
         StartUp.GDemoImportNbr = 0
