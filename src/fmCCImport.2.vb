@@ -133,8 +133,7 @@ Partial Public Class fmCCImport
 
             Lbl_CA.Text = CCImportUIProcess.GImportProvider.CreditAmt.ToString("C2")
             Lbl_CNbr.Text = CCImportUIProcess.GImportProvider.CreditNbr
-            ' The provider counts charges as a positive total; shown signed, as the filter totals are.
-            Lbl_DA.Text = (-CCImportUIProcess.GImportProvider.DebitAmt).ToString("C2")
+            Lbl_DA.Text = CCImportUIProcess.GImportProvider.DebitAmt.ToString("C2")
             Lbl_DN.Text = CCImportUIProcess.GImportProvider.DebitNbr
             ucbAccounts.Text = iQBAcctName
 

@@ -16,13 +16,13 @@ Public Class BankFileTests
 
     ''' <summary>Each kind gives its rows (charges negative), the statement period and the totals fmCCImport shows.</summary>
     <Theory>
-    <InlineData("sample.qif", "", "2024-01-05 -12.50 Coffee Shop/Latte/101;2024-01-20 1000.00 Payment//", "2024-01-05", "2024-01-20", "12.50", "1000.00")>
-    <InlineData("sample_v1.ofx", "", "2024-01-05 -42.10 Book & Co/Books/;2024-01-15 100.00 Payment//77", "2024-01-01", "2024-01-31", "42.10", "100.00")>
-    <InlineData("sample_v2.qfx", "", "2024-02-03 -7.25 Deli/Lunch/12;2024-02-10 3.00 Refund//", "2024-02-01", "2024-02-29", "7.25", "3.00")>
-    <InlineData("sample.csv", "", "2024-03-01 -19.99 Tunes/Music, monthly/R1;2024-03-04 1200.50 /Payment/", "2024-03-01", "2024-03-04", "19.99", "1200.50")>
-    <InlineData("debitcredit.etx", "debitcredit.evretix", "2024-04-02 -30.00 Fuel/Fuel/;2024-04-09 5.00 Refund fuel/Refund fuel/", "2024-04-02", "2024-04-09", "30.00", "5.00")>
-    <InlineData("sample.xls", "", "2024-05-06 -55.50 Hotel/Hotel/;2024-05-07 12.00 Refund/Refund/", "2024-05-06", "2024-05-07", "55.50", "12.00")>
-    <InlineData("sample.xlsx", "", "2024-05-06 -55.50 Hotel/Hotel/;2024-05-07 12.00 Refund/Refund/", "2024-05-06", "2024-05-07", "55.50", "12.00")>
+    <InlineData("sample.qif", "", "2024-01-05 -12.50 Coffee Shop/Latte/101;2024-01-20 1000.00 Payment//", "2024-01-05", "2024-01-20", "-12.50", "1000.00")>
+    <InlineData("sample_v1.ofx", "", "2024-01-05 -42.10 Book & Co/Books/;2024-01-15 100.00 Payment//77", "2024-01-01", "2024-01-31", "-42.10", "100.00")>
+    <InlineData("sample_v2.qfx", "", "2024-02-03 -7.25 Deli/Lunch/12;2024-02-10 3.00 Refund//", "2024-02-01", "2024-02-29", "-7.25", "3.00")>
+    <InlineData("sample.csv", "", "2024-03-01 -19.99 Tunes/Music, monthly/R1;2024-03-04 1200.50 /Payment/", "2024-03-01", "2024-03-04", "-19.99", "1200.50")>
+    <InlineData("debitcredit.etx", "debitcredit.evretix", "2024-04-02 -30.00 Fuel/Fuel/;2024-04-09 5.00 Refund fuel/Refund fuel/", "2024-04-02", "2024-04-09", "-30.00", "5.00")>
+    <InlineData("sample.xls", "", "2024-05-06 -55.50 Hotel/Hotel/;2024-05-07 12.00 Refund/Refund/", "2024-05-06", "2024-05-07", "-55.50", "12.00")>
+    <InlineData("sample.xlsx", "", "2024-05-06 -55.50 Hotel/Hotel/;2024-05-07 12.00 Refund/Refund/", "2024-05-06", "2024-05-07", "-55.50", "12.00")>
     Public Sub EachFileKindIsRead(file As String, format As String, rows As String, first As String, last As String, debit As Decimal, credit As Decimal)
         TestEnv.Fresh()
         TestEnv.RunProgram(Sub()

@@ -15,7 +15,7 @@ Namespace BankAccount
 
         Public ReadOnly Property CreditAmt As Decimal
         Public ReadOnly Property CreditNbr As Integer
-        ''' <summary>Total of the charges, as a positive number.</summary>
+        ''' <summary>Total of the charges, negative as the charges are.</summary>
         Public ReadOnly Property DebitAmt As Decimal
         Public ReadOnly Property DebitNbr As Integer
 
@@ -34,7 +34,7 @@ Namespace BankAccount
             End Try
             For Each r As CommonTables.BankTransactionsRow In _tb
                 If r.Amount < 0 Then
-                    _DebitAmt -= r.Amount : _DebitNbr += 1
+                    _DebitAmt += r.Amount : _DebitNbr += 1
                 Else
                     _CreditAmt += r.Amount : _CreditNbr += 1
                 End If
