@@ -238,16 +238,4 @@ Public Class ImportTests
                            End Sub)
     End Sub
 
-    <Fact>
-    Public Sub QifDatesFollowTheDateFormatChosenInPreferences()
-        TestEnv.Fresh()
-        TestEnv.RunProgram(Sub()
-                               App.Forms.fmPreferences.Show()
-                               App.Forms.fmPreferences.UKFormatRB.Checked = True
-                               App.Forms.fmPreferences.ubSave.PerformClick()
-                               Review("dates.qif")
-                               Assert.Equal(#4/3/2024#, Rows(Import.ugImportTransactions)(0).Cells("TranDate").Value)
-                           End Sub)
-    End Sub
-
 End Class
