@@ -4,15 +4,6 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>Split, bill payment, alias and vendor/customer dialogs of the import window.</summary>
 Public Class DialogTests
 
-    ''' <summary>Reviews tests/data/visa.qif against the Visa Card account.</summary>
-    Private Shared Sub Review()
-        With App.Forms.fmAccountSel
-            .ImportFileTxt.Text = Path.Combine(TestEnv.DataDir, "visa.qif")
-            .ucbCCAccts.Value = "Visa Card"
-            .ReviewBtn.PerformClick()
-        End With
-    End Sub
-
     ''' <summary>The import row whose memo starts so, after a right mouse press on it (as before its context menu).</summary>
     Private Shared Function Press(memo As String) As UltraGridRow
         Dim grid = App.Forms.fmCCImport.ugImportTransactions
@@ -33,17 +24,6 @@ Public Class DialogTests
         App.Forms.fmCCImport.btnAddtoQB.PerformClick()
     End Sub
 
-    ''' <summary>Runs act once the dialog shows (a step that opens it modally blocks until it closes).</summary>
-    Private Shared Sub WhenShown(dialog As Form, act As Action)
-        Dim t As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               If Not dialog.Visible Then Return
-                               t.Stop()
-                               act()
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>The company file's records of a kind (CreditCardCharge, Bill, Vendor...).</summary>
     Private Shared Function Company(kind As String) As XmlNodeList
         Dim d As New XmlDocument
@@ -56,10 +36,10 @@ Public Class DialogTests
         TestEnv.Fresh()
         Dim status As String = Nothing
         TestEnv.RunProgram(Sub()
-                               Review()
+                               Review("visa.qif")
                                Dim row = Press("STAPLES")
-                               WhenShown(App.Forms.fmSplit,
-                                         Sub()
+                               WhenShown(Of fmSplit)(
+                                         Sub(d)
                                              With App.Forms.fmSplit
                                                  .btnAdd.PerformClick()
                                                  .ugSplits.Rows(0).Cells("Amount").Value = -40D
@@ -88,12 +68,12 @@ Public Class DialogTests
         TestEnv.Fresh()
         Dim status As String = Nothing
         TestEnv.RunProgram(Sub()
-                               Review()
+                               Review("visa.qif")
                                Press("STAPLES").Cells("Payee").Value = "Office Depot"
                                Dim row = Press("STAPLES")
                                Assert.True(App.Forms.fmCCImport.tsmAssignInvBill.Visible)
-                               WhenShown(App.Forms.fmBill,
-                                         Sub()
+                               WhenShown(Of fmBill)(
+                                         Sub(d)
                                              With App.Forms.fmBill
                                                  Dim bill = .ugBills.Rows.Cast(Of UltraGridRow).Single(Function(r) CStr(r.Cells("RefNo").Value) = "OD-1002")
                                                  bill.Cells("Apply").Value = True
@@ -121,7 +101,7 @@ Public Class DialogTests
                                                       Skip(1).Select(Function(r) r.Cells("Payee").Value & "/" & r.Cells("Account").Value))
         Dim seen As New List(Of String)
         TestEnv.RunProgram(Sub()
-                               Review()
+                               Review("visa.qif")
                                Press("CORNER")
                                App.Forms.fmCCImport.tsmAddAlias.PerformClick()
                                With App.Forms.fmAddAlias
@@ -152,7 +132,7 @@ Public Class DialogTests
                                    .btnDelete.PerformClick()
                                    .btnSave.PerformClick()
                                End With
-                               Review()
+                               Review("visa.qif")
                                seen.Add(rows())
                            End Sub)
         Assert.Equal({"Corner Cafe/Meals and Entertainment;Staples/;Refund/",
@@ -165,7 +145,7 @@ Public Class DialogTests
         TestEnv.Fresh()
         Dim status As String = Nothing
         TestEnv.RunProgram(Sub()
-                               Review()
+                               Review("visa.qif")
                                Dim row = Press("CORNER")
                                App.Forms.fmCCImport.tsmiAddVendorCust.PerformClick()
                                With App.Forms.fmAddVendorCust
@@ -190,10 +170,10 @@ Public Class DialogTests
         TestEnv.Fresh()
         Dim status As String = Nothing
         TestEnv.RunProgram(Sub()
-                               Review()
+                               Review("visa.qif")
                                Press("STAPLES").Cells("Payee").Value = "Office Depot"
                                Dim row = Press("STAPLES")
-                               WhenShown(App.Forms.fmBill, Sub()
+                               WhenShown(Of fmBill)(Sub(d)
                                                                App.Forms.fmBill.ugBills.Rows(1).Cells("Apply").Value = True
                                                                App.Forms.fmBill.ugBills.Rows(1).Cells("AmountToApply").Value = 60D
                                                                App.Forms.fmBill.btnOK.PerformClick()

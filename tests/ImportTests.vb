@@ -12,14 +12,6 @@ Public Class ImportTests
         End Get
     End Property
 
-    ''' <summary>Picks a file and account in the account selection window and reviews them.</summary>
-    Private Shared Sub Review(file As String, Optional account As String = "Visa Card")
-        Dim sel = App.Forms.fmAccountSel
-        sel.ucbCCAccts.Value = account
-        sel.ImportFileTxt.Text = Path.Combine(TestEnv.DataDir, file)
-        sel.ReviewBtn.PerformClick()
-    End Sub
-
     Private Shared Function Rows(grid As UltraGridBase) As List(Of UltraGridRow)
         Return grid.Rows.Cast(Of UltraGridRow).ToList
     End Function
@@ -40,21 +32,6 @@ Public Class ImportTests
         For Each name In {"OnMouseDown", "OnMouseUp"}
             GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view, {args})
         Next
-    End Sub
-
-    ''' <summary>Acts in the first window of type T that shows (a modal one blocks the step that opens it).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
-        Dim done = 0
-        Dim poll As Threading.Timer = Nothing
-        poll = New Threading.Timer(Sub()
-                                       Try
-                                           Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                           If f Is Nothing OrElse Threading.Interlocked.Exchange(done, 1) = 1 Then Return
-                                           poll.Dispose()
-                                           f.BeginInvoke(Sub() act(f))
-                                       Catch ex As InvalidOperationException
-                                       End Try
-                                   End Sub, Nothing, 100, 100)
     End Sub
 
     Private Shared Function QBClearStatus(txnId As String) As String

@@ -55,23 +55,8 @@ Public Class OnlineTests
         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, rc.X + 2, rc.Y + 2, 0)})
     End Sub
 
-    ''' <summary>Runs act on the next modal dialog of type T once it shows.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(act As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                If f Is Nothing Then Return
-                                tm.Stop()
-                                act(f)
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Function Review() As Dictionary(Of String, String)
-        Dim sel = App.Forms.fmAccountSel
-        sel.ImportFileTxt.Text = Path.Combine(TestEnv.DataDir, "online.qif")
-        sel.ucbCCAccts.Text = "Visa Card"
-        sel.ReviewBtn.PerformClick()
+        TestEnv.Review("online.qif")
         Return App.Forms.fmCCImport.ugImportTransactions.Rows.Cast(Of UltraGridRow).ToDictionary(Function(r) CStr(r.Cells("Payee").Value), Function(r) CStr(r.Cells("Status").Value))
     End Function
 
@@ -93,7 +78,7 @@ Public Class OnlineTests
                                Dim f = App.Forms.fmCCImport, g = f.ugImportTransactions
                                Row(g, "Corner Cafe").Cells("Account").Value = "Meals and Entertainment"
                                Press(g, Row(g, "Skyline Airlines"))
-                               OnDialog(Of fmSplit)(Sub(d)
+                               WhenShown(Of fmSplit)(Sub(d)
                                                         Dim t = CType(d.ugSplits.DataSource, DataTable)
                                                         d.btnAdd.PerformClick()
                                                         t.Rows(0)("Amount") = -70D : t.Rows(0)("Account") = "Travel"
@@ -103,7 +88,7 @@ Public Class OnlineTests
                                                     End Sub)
                                f.tsmiSplit.PerformClick()
                                Press(g, Row(g, "Paper Supply Co"))
-                               OnDialog(Of fmBill)(Sub(d)
+                               WhenShown(Of fmBill)(Sub(d)
                                                        CType(d.ugBills.DataSource, DataTable).Select("RefNo = 'INV-1001'")(0)("Apply") = True
                                                        d.btnOK.PerformClick()
                                                    End Sub)

@@ -4,20 +4,6 @@ Imports Infragistics.Win.UltraWinGrid
 ''' <summary>Company configurations, preferences, reload, audit log, export, registration info and exit.</summary>
 Public Class SettingsTests
 
-    ''' <summary>Acts once on the first shown form of type T, on its own thread.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
-        Dim timer As Threading.Timer = Nothing
-        timer = New Threading.Timer(Sub()
-                                        Try
-                                            Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.IsHandleCreated AndAlso (match Is Nothing OrElse match(x)))
-                                            If f Is Nothing Then Return
-                                            timer.Dispose()
-                                            f.BeginInvoke(Sub() act(f))
-                                        Catch ex As InvalidOperationException
-                                        End Try
-                                    End Sub, Nothing, 300, 300)
-    End Sub
-
     ''' <summary>Answers the next save file dialog (Mono's own form) with file.</summary>
     Private Shared Sub SaveAs(file As String)
         WhenShown(Of Form)(Sub(f)
@@ -43,13 +29,6 @@ Public Class SettingsTests
         g.GroupID = id : g.DisplayName = name
         dm.DataMapFile_TB.AddDMGroupsRow(g)
         dm.SaveDataMapFile()
-    End Sub
-
-    ''' <summary>Reviews a data file against the Visa Card account: the import window shows.</summary>
-    Private Shared Sub Review(file As String)
-        App.Forms.fmAccountSel.ImportFileTxt.Text = Path.Combine(TestEnv.DataDir, file)
-        App.Forms.fmAccountSel.ucbCCAccts.Text = "Visa Card"
-        App.Forms.fmAccountSel.ReviewBtn.PerformClick()
     End Sub
 
     ' Job 3; issue 9: the second configuration used first has settings row 0, found by its ConfigID.

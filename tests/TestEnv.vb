@@ -101,4 +101,27 @@ Public Module TestEnv
         Next
     End Sub
 
+    ''' <summary>Picks a file of tests/data and an account in the account selection window and reviews them.</summary>
+    Public Sub Review(file As String, Optional account As String = "Visa Card")
+        Dim sel = App.Forms.fmAccountSel
+        sel.ucbCCAccts.Value = account
+        sel.ImportFileTxt.Text = Path.Combine(DataDir, file)
+        sel.ReviewBtn.PerformClick()
+    End Sub
+
+    ''' <summary>Acts in the first shown window of type T that match accepts (a modal one blocks the step that opens it).</summary>
+    Public Sub WhenShown(Of T As Form)(act As Action(Of T), Optional match As Func(Of T, Boolean) = Nothing)
+        Dim done = 0
+        Dim timer As Threading.Timer = Nothing
+        timer = New Threading.Timer(Sub()
+                                        Try
+                                            Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.IsHandleCreated AndAlso (match Is Nothing OrElse match(x)))
+                                            If f Is Nothing OrElse Threading.Interlocked.Exchange(done, 1) = 1 Then Return
+                                            timer.Dispose()
+                                            f.BeginInvoke(Sub() act(f))
+                                        Catch ex As InvalidOperationException
+                                        End Try
+                                    End Sub, Nothing, 100, 100)
+    End Sub
+
 End Module
