@@ -17,4 +17,21 @@ Public Class StartTests
         Assert.Equal(1, Configuration.ReadImportSettings(TestEnv.Folder)(0).ConfigID)
     End Sub
 
+    ' Job 4 on screen: the Browse button and the CSV/Excel format list lie inside their panels.
+    <Fact>
+    Public Sub FileBrowseAndFormatListLieInsideTheirPanels()
+        TestEnv.Fresh()
+        Dim inside = Function(c As Control) c.Parent.ClientRectangle.Contains(c.Bounds)
+        Dim browse, format As Boolean
+        TestEnv.RunProgram(Sub()
+                               browse = inside(App.Forms.fmAccountSel.ImportBrowseBtn)
+                               App.Forms.fmAccountSel.BeginInvoke(Sub()
+                                                                      format = inside(App.Forms.GettingStarted_XLS_CVS.ucFileFormat)
+                                                                      App.Forms.GettingStarted_XLS_CVS.CloseBtn.PerformClick()
+                                                                  End Sub)
+                               App.Forms.GettingStarted_XLS_CVS.ShowDialog()
+                           End Sub)
+        Assert.True(browse AndAlso format)
+    End Sub
+
 End Class
