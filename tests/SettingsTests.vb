@@ -139,7 +139,11 @@ Public Class SettingsTests
         Dim before, after As Boolean
         TestEnv.RunProgram(Sub()
                                Review("visa.qif")
-                               CCImportUIProcess.GAcctSoftProvider.QuickAdd("Acme Fuel", AcctingBaseClass.AcctSoftCommon.QuickAddTypes.Vendor)
+                               ' QuickBooks itself adds the vendor to the company file.
+                               Dim company As New Xml.XmlDocument
+                               company.Load(Environment.GetEnvironmentVariable("QB_COMPANY_FILE"))
+                               company.DocumentElement.InnerXml &= "<VendorRet><ListID>200-1</ListID><EditSequence>1</EditSequence><Name>Acme Fuel</Name><FullName>Acme Fuel</FullName><IsActive>true</IsActive><Sublevel>0</Sublevel></VendorRet>"
+                               company.Save(Environment.GetEnvironmentVariable("QB_COMPANY_FILE"))
                                Dim listed = Function() App.Forms.fmCCImport.ucbPayee.Rows.Cast(Of UltraGridRow).Any(Function(r) CStr(r.Cells("FullName").Value) = "Acme Fuel")
                                before = listed()
                                App.Forms.fmCCImport.tsmiReloadQB.PerformClick()

@@ -1,7 +1,8 @@
 ' Stand-in for QuickBooks Desktop's qbXML request processor (QBXMLRP2.RequestProcessor).
 ' One company lives in an XML file of qbXML "...Ret" elements, named by the environment variable
 ' QB_COMPANY_FILE (or the .xml file passed to BeginSession). Queries are filtered, adds get new IDs and
-' edit sequences, and every change is saved to the file.
+' edit sequences, and every change is saved to the file. A file written by another since it was read
+' (QuickBooks itself, say) is read again before the next request is answered.
 Imports System.Globalization
 Imports System.IO
 Imports System.Linq
@@ -16,6 +17,7 @@ Namespace QBXMLRP2Lib
         Private Shared ReadOnly Entities As String() = {"Vendor", "Customer", "Employee", "OtherName"}
         Private _file As String
         Private _doc As XmlDocument
+        Private _stamp As Date
         Private _ticket As String
 
         Private Class QBError
@@ -37,6 +39,7 @@ Namespace QBXMLRP2Lib
             _doc = New XmlDocument()
             _doc.Load(f)
             _file = f
+            _stamp = File.GetLastWriteTimeUtc(f)
             _ticket = Guid.NewGuid().ToString("B")
             Return _ticket
         End Function
@@ -51,6 +54,7 @@ Namespace QBXMLRP2Lib
 
         Public Function ProcessRequest(ticket As String, inputRequest As String) As String
             If _ticket Is Nothing OrElse ticket <> _ticket Then Throw New COMException("The ticket parameter is invalid.", &H80040401)
+            If File.GetLastWriteTimeUtc(_file) <> _stamp Then _doc.Load(_file) : _stamp = File.GetLastWriteTimeUtc(_file)
             Dim req As New XmlDocument()
             req.LoadXml(inputRequest)
             Dim msgs = CType(req.SelectSingleNode("/QBXML/QBXMLMsgsRq"), XmlElement)
@@ -78,7 +82,7 @@ Namespace QBXMLRP2Lib
                     If msgs.GetAttribute("onError") <> "continueOnError" Then Exit For
                 End Try
             Next
-            If changed Then _doc.Save(_file)
+            If changed Then _doc.Save(_file) : _stamp = File.GetLastWriteTimeUtc(_file)
             Return resp.OuterXml
         End Function
 
