@@ -293,6 +293,7 @@ Module CCImportUIProcess
                                                                                     _AcctingSoftwareCountry)
                             Application.DoEvents()
                             AcctingBase.BeginSession()
+                            AcctingBase.Dispose()
                             Application.DoEvents()
                         Catch ex As Exception
                             ' The message is cut to at most 1500 characters before being passed
@@ -307,6 +308,7 @@ Module CCImportUIProcess
                                                                                             _AcctingSoftwareCountry)
                                     Application.DoEvents()
                                     AcctingBase.BeginSession()
+                                    AcctingBase.Dispose()
                                     Application.DoEvents()
                                 Catch exx As Exception
                                     MessageBox.Show("There was another error accessing QuickBooks.  eZ Credit Card Import is closing.")
@@ -336,12 +338,11 @@ Module CCImportUIProcess
         'Initialize QBProvider
         Try
 
+            ' tempview stays live over GQBCompaniesFile, so a row added above for this
+            ' configid appears here as item 0. A configid with no row throws here.
+            qbrow = tempview.Item(0).Row
             ' An existing provider is reused, and only BeginSession is called again.
             If GAcctSoftProvider Is Nothing Then
-                ' tempview stays live over GQBCompaniesFile, so a row added above for this
-                ' configid appears here as item 0. A configid with no row throws here.
-                qbrow = tempview.Item(0).Row
-
                 If qbrow.Version.Contains("QuickBooks Online Edition") Then
                     AcctSoftBaseClass.SoftwareKey = _SoftwareKey.SoftwareKey
                     AcctSoftBaseClass.UseProvidedKeys = True
@@ -962,9 +963,9 @@ Module CCImportUIProcess
     Public Sub GotoEVRETIXSite()
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Try
-            System.Diagnostics.Process.Start(AppConfig.GFIConfig.FIURL)
+            System.Diagnostics.Process.Start(AppConfig.GFIConfig.App_Url_Base)
         Catch ex As Exception
-            MessageBox.Show("Unable to open link to " & AppConfig.GFIConfig.FIURL)
+            MessageBox.Show("Unable to open link to " & AppConfig.GFIConfig.App_Url_Base)
         End Try
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
@@ -1216,7 +1217,7 @@ Module CCImportUIProcess
                         If dvClassList.Count = 1 Then
                             tran.TranClass = CType(dvClassList.Item(0).Item("FullName"), String)
                         Else
-                            dvClassList.RowFilter = "Name like ' " + FilterSafeString(tran.TranClass.Trim) + " %'"
+                            dvClassList.RowFilter = "Name like '% " + FilterSafeString(tran.TranClass.Trim) + " %'"
                             If dvClassList.Count = 1 Then
                                 tran.TranClass = CType(dvClassList.Item(0).Item("FullName"), String)
                             Else
@@ -1241,7 +1242,7 @@ Module CCImportUIProcess
                         If dvAcctList.Count = 1 Then
                             tran.Account = CType(dvAcctList.Item(0).Item("FullName"), String)
                         Else
-                            dvAcctList.RowFilter = "FullName like ' " + FilterSafeString(tran.Account.Trim) + " %'"
+                            dvAcctList.RowFilter = "FullName like '% " + FilterSafeString(tran.Account.Trim) + " %'"
                             If dvAcctList.Count = 1 Then
                                 tran.Account = CType(dvAcctList.Item(0).Item("FullName"), String)
                             Else
@@ -1454,7 +1455,7 @@ Module CCImportUIProcess
         Dim tmpStartDate As Date = oBankTran.TranDate.AddDays(-CurrentSettings.MatchRange)
         Dim tmpEndDate As Date = oBankTran.TranDate.AddDays(CurrentSettings.MatchRange)
 
-        tmpString = "Amount = " & oBankTran.Amount.ToString
+        tmpString = "Amount = " & oBankTran.Amount.ToString(Globalization.CultureInfo.InvariantCulture)
         If CurrentSettings.MatchRefNo Then
             If Not String.IsNullOrEmpty(oBankTran.RefNo) Then
                 Dim tmpRefNo As String
@@ -1546,11 +1547,11 @@ Module CCImportUIProcess
                                ByVal sourceTable As DataTable, datatype As String, sortorder As Integer)
         QBClass.Common.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Try
-            ' Declared outside the loop, so a DBNull or empty SubLevel keeps the previous row's
-            ' value, which is 0 before any row is read.
+            ' A DBNull or empty SubLevel counts as 0.
             Dim Sublevel As Integer
             For Each row As DataRow In sourceTable.Rows
                 Try
+                    Sublevel = 0
                     If row("SubLevel") Is Nothing Then
                         Sublevel = 1
                     Else

@@ -145,7 +145,7 @@ Partial Public Class fmAccountSel
 
             Me.UseWaitCursor = False
             fmCCImport.Focus()
-            ImportProcessingDlg.Hide()
+            ImportProcessingDlg.Close()
             fmCCImport.Show()
 
             If My.Settings.DisplaygsReview Then
@@ -159,13 +159,13 @@ Partial Public Class fmAccountSel
         Catch ex As BankAcctCommon.EmptyFileException
             Me.UseWaitCursor = False
             Me.TopLevel = True
-            ImportProcessingDlg.Hide()
+            ImportProcessingDlg.Close()
             MsgBox("The file selected does not contain transactions.", MsgBoxStyle.Information)
             Me.Focus()
             Me.Show()
         Catch ex As Exception
             Me.UseWaitCursor = False
-            ImportProcessingDlg.Hide()
+            ImportProcessingDlg.Close()
             MsgBox("There was the following error processing your file:  " & ex.Message)
             Me.Show()
         End Try
@@ -247,7 +247,7 @@ Partial Public Class fmAccountSel
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
     ''' <summary>
-    ''' tsmAbout.Click is also handled by tsmAbout_Click, so one click runs both handlers.
+    ''' tsmAbout shows FIURLLabel, so it opens the institution's site.
     ''' </summary>
     Private Sub tsmContext_Click(sender As Object, e As EventArgs) Handles tsmAbout.Click
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -267,7 +267,7 @@ Partial Public Class fmAccountSel
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub tsmAbout_Click(sender As Object, e As EventArgs) Handles tsmAbout.Click
+    Private Sub tsmAbout_Click(sender As Object, e As EventArgs)
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         CCImportUIProcess.ShowHome()
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)

@@ -96,10 +96,10 @@ Public Class fmAddVendorCust
             'Add the alias and load.
 
             If cbIncludeAlias.Checked Then
-                ' The payee is the untrimmed name text. Account and class go as typed; their
-                ' LostFocus handlers have already cleared any value that does not match exactly
-                ' one list entry.
-                CCImportUIProcess.AddAlias(tbmemo.Text, tbName.Text, "", ucbAccount.Text, ucbClass.Text)
+                ' The payee is the trimmed name, as the vendor or customer was added. Account and
+                ' class go as typed; their LostFocus handlers have already cleared any value that
+                ' does not match exactly one list entry.
+                CCImportUIProcess.AddAlias(tbmemo.Text, tbName.Text.Trim, "", ucbAccount.Text, ucbClass.Text)
 
                 ' Lets the import form refresh its alias data so the new rule is used.
                 fmCCImport.AliasesChanged()
@@ -151,7 +151,7 @@ Public Class fmAddVendorCust
             'Add the alias and load.
 
             If cbIncludeAlias.Checked Then
-                CCImportUIProcess.AddAlias(tbmemo.Text, tbName.Text, "", ucbAccount.Text, ucbClass.Text)
+                CCImportUIProcess.AddAlias(tbmemo.Text, tbName.Text.Trim, "", ucbAccount.Text, ucbClass.Text)
 
                 fmCCImport.AliasesChanged()
             End If

@@ -318,7 +318,7 @@ Partial Public Class fmCCImport
         Dim colIndex As New ArrayList
 
         For i = 0 To ugImportTransactions.Rows.Count - 1
-            xMemo = CStr(ugImportTransactions.Rows(i).Cells("Memo").Value)
+            xMemo = Convert.ToString(ugImportTransactions.Rows(i).Cells("Memo").Value)
 
             iMemo = iMemo.ToUpper
             xMemo = xMemo.ToUpper

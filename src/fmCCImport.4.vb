@@ -281,9 +281,9 @@ Partial Public Class fmCCImport
                     ' FindTransaction.
                     _dvQBTrans.RowFilter = "AcctSoftID like '" & e.Row.Cells("AcctSoftID").Value.ToString() & "'"
                 Case "Transaction Amount"
-                    ' The amount goes into the filter as text, so a value of 12.5 gives
-                    ' "Amount=12.5".
-                    _dvQBTrans.RowFilter = "Amount=" & e.Row.Cells("Amount").Value.ToString()
+                    ' The amount goes into the filter as invariant text, so a value of 12.5 gives
+                    ' "Amount=12.5" in every culture.
+                    _dvQBTrans.RowFilter = "Amount=" & Convert.ToString(e.Row.Cells("Amount").Value, Globalization.CultureInfo.InvariantCulture)
                     ' Inside this case the filter text is never "None", so only Matched rows look
                     ' up their transaction here.
                     If e.Row.Cells("Status").Value.ToString().Equals("Matched") Or (e.Row.Cells("Status").Value.ToString().Equals("Imported") And ucQBFilter.Text = "None") Then
@@ -311,6 +311,7 @@ Partial Public Class fmCCImport
         ugImportTransactions.DisplayLayout.Bands(0).Columns("CustomerJob").AutoCompleteMode = Infragistics.Win.AutoCompleteMode.Suggest
         ugImportTransactions.DisplayLayout.Bands(0).Columns("CustomerJob").EditorComponent = ucbCustomersJobs
         ugImportTransactions.DisplayLayout.Bands(0).Columns("TranClass").AutoCompleteMode = Infragistics.Win.AutoCompleteMode.Suggest
+        ugImportTransactions.DisplayLayout.Bands(0).Columns("TranClass").EditorComponent = ucbClass
         ugImportTransactions.DisplayLayout.Bands(0).Columns("ItemRef").AutoCompleteMode = Infragistics.Win.AutoCompleteMode.Suggest
         ugImportTransactions.DisplayLayout.Bands(0).Columns("ItemRef").EditorComponent = ucbItems
 

@@ -46,7 +46,6 @@ Partial Public Class fmCCImport
 
         'Set default tooltips for header columns in the Import Transactions grid
         e.Layout.Bands(0).Columns("Memo").Header.ToolTipText = "Transaction Description"
-        e.Layout.Bands(0).Columns(0).Header.ToolTipText = "Import checked transactions into QuickBooks"
         e.Layout.Bands(0).Columns("TranClass").Header.ToolTipText = "Transaction Class"
         e.Layout.Bands(0).Columns("TranDate").Header.ToolTipText = "Transaction Date"
         e.Layout.Bands(0).Columns("Amount").Header.ToolTipText = "Transaction Amount"
@@ -78,6 +77,7 @@ Partial Public Class fmCCImport
         If Not e.Layout.Bands(0).Columns.Exists("Action") Then
             Dim objColumn As UltraGridColumn = e.Layout.Bands(0).Columns.Add("Action")
             objColumn.Header.Caption = "Import?"
+            objColumn.Header.ToolTipText = "Import checked transactions into QuickBooks"
             ' Moves the column to the left on screen only. Its index in Columns stays after the
             ' bound columns.
             objColumn.Header.VisiblePosition = 0

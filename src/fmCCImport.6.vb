@@ -65,7 +65,7 @@ Partial Public Class fmCCImport
                     End If
                 Case "Transaction Amount"
                     If Not ugImportTransactions.ActiveRow Is Nothing Then
-                        _dvQBTrans.RowFilter = "Amount=" & ugImportTransactions.ActiveRow.Cells("Amount").Value.ToString
+                        _dvQBTrans.RowFilter = "Amount=" & Convert.ToString(ugImportTransactions.ActiveRow.Cells("Amount").Value, Globalization.CultureInfo.InvariantCulture)
                     End If
                 Case Else
                     _dvQBTrans.RowFilter = ""
@@ -354,7 +354,7 @@ Partial Public Class fmCCImport
 
                 Case "Transaction Amount"
                     If Not ugImportTransactions.ActiveRow Is Nothing Then
-                        _dvQBTrans.RowFilter = "Amount=" & ugImportTransactions.ActiveRow.Cells("Amount").Value.ToString
+                        _dvQBTrans.RowFilter = "Amount=" & Convert.ToString(ugImportTransactions.ActiveRow.Cells("Amount").Value, Globalization.CultureInfo.InvariantCulture)
                     Else
                         ' Same fixed-literal filter as the Exact Match case when no import row is
                         ' active.

@@ -267,14 +267,15 @@ Partial Public Class fmCCImport
     Private Sub tsmiReloadQB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiReloadQB.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
-        Dim fmP As New fmProcessing
-        fmP.SetText(GCCImpConfig.ServiceName, "Reading Data...     Please Wait.")
-        fmP.Activate()
-        fmP.Show()
-        ' Refresh paints the processing form before ReloadQBData runs on the UI thread.
-        fmP.Refresh()
-        ReloadQBData()
-        fmP.Hide()
+        Using fmP As New fmProcessing
+            fmP.SetText(GCCImpConfig.ServiceName, "Reading Data...     Please Wait.")
+            fmP.Activate()
+            fmP.Show()
+            ' Refresh paints the processing form before ReloadQBData runs on the UI thread; the
+            ' form is closed at End Using, also when the reload fails.
+            fmP.Refresh()
+            ReloadQBData()
+        End Using
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
     End Sub
 
@@ -414,13 +415,14 @@ Partial Public Class fmCCImport
 
         Try
             If sdFile.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                ' Excel2007 writes the .xlsx format offered by the dialog. Failures are only
-                ' logged; the user sees no message.
+                ' Excel2007 writes the .xlsx format offered by the dialog. A failure is logged and
+                ' shown to the user.
                 ugExporter.Export(ugImportTransactions, sdFile.FileName, Infragistics.Documents.Excel.WorkbookFormat.Excel2007)
             End If
 
         Catch ex As Exception
             Logger.log.Error("Error saving vendors to excel.", ex)
+            MsgBox("There was an error exporting the file: " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
     End Sub
 

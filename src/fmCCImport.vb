@@ -78,8 +78,9 @@ Partial Public Class fmCCImport
 
         Try
 
-            ' The counts come from shared CCImportUIProcess members, not from this form's tables,
-            ' which were created empty just above.
+            ' Reads the file into the tables created above and fills the file's dates; the counts
+            ' come from the shared CCImportUIProcess members that this call sets.
+            CCImportUIProcess.InitializeBankAcctImport(iQIFFileName, iQBAcctName, ImportTransactions, QBAcctTransactions, FileStartDate, FileEndDate, "")
             MatchedNbrLbl.Text = CStr(CCImportUIProcess.GMatchNbr)
             TransNbrLbl.Text = CStr(CCImportUIProcess.GTransactionNbr)
             ImportNbrLbl.Text = CStr(CCImportUIProcess.GImportNbr)

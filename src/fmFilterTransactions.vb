@@ -34,7 +34,10 @@ Public Class fmFilterTransactions
 
     Public Sub SetDates(ByVal startdate As String, ByVal enddate As String)
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
-        cbxError.Checked = cbxImported.Checked = cbxMatched.Checked = cbxUnmatched.Checked
+        cbxError.Checked = True
+        cbxImported.Checked = True
+        cbxMatched.Checked = True
+        cbxUnmatched.Checked = True
         tbDescription.Text = ""
         dtpStart.Text = startdate
         dtpEnd.Text = enddate

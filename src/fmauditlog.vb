@@ -107,7 +107,7 @@ Public Class fmauditlog
                             End If
                         End If
 
-                        DetailString = DetailString + rowView("Title")
+                        DetailString = DetailString + """" + rowView("Title").ToString.Replace("""", """""") + """"
                         oWrite.WriteLine(DetailString)
                         ' The detail text already ends in vbCrLf, so both branches leave one blank
                         ' line after each entry group.
@@ -127,6 +127,7 @@ Public Class fmauditlog
             End If
         Catch ex As Exception
             Logger.log.Error("Error Exporting Audit Log.", ex)
+            MsgBox("There was an error exporting the audit log: " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub

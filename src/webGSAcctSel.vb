@@ -57,8 +57,8 @@ Public Class webGSAcctSel
             wbAcctSel.ScrollBarsEnabled = False
             Me.Height = doc.Window.Size.Height + 25
         End If
-        ' Every page shown here must carry hdnStatus, and hdnAction once the status is Success.
-        If doc.GetElementById("hdnStatus").GetAttribute("Value") = "Success" Then
+        ' A page without hdnStatus (an image or frame) leaves the form open; a Success page carries hdnAction.
+        If doc.GetElementById("hdnStatus")?.GetAttribute("Value") = "Success" Then
             If doc.GetElementById("hdnAction").GetAttribute("Value") = "DontShow" Then
                 ' Saved at once so the choice outlasts a restart.
                 My.Settings.DisplayAcctSelect = False

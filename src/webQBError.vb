@@ -55,8 +55,8 @@ Public Class webQBError
             wbReg.ScrollBarsEnabled = False
             Me.Height = doc.Window.Size.Height + 25
         End If
-        ' The page must carry hdnStatus; until it reads Success the dialog stays open.
-        If doc.GetElementById("hdnStatus").GetAttribute("Value") = "Success" Then
+        ' Until the page's hdnStatus reads Success (a page without it never does) the dialog stays open.
+        If doc.GetElementById("hdnStatus")?.GetAttribute("Value") = "Success" Then
             ' OK only for TryAgain; any other action on a successful page gives Cancel.
             If doc.GetElementById("hdnAction").GetAttribute("Value") = "TryAgain" Then
                 Me.DialogResult = DialogResult.OK

@@ -62,7 +62,7 @@ Public Class webRegistration
         End If
 
         ' Check if it is a new registration
-        If oHDoc.GetElementById("hdnAction").GetAttribute("Value") = "Registered" Then
+        If oHDoc.GetElementById("hdnAction")?.GetAttribute("Value") = "Registered" Then
             '  Address Info
             Dim addr As New Address
             addr.SetFullAddress("", "", "", "", "", "")

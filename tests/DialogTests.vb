@@ -150,7 +150,8 @@ Public Class DialogTests
                                App.Forms.fmCCImport.tsmiAddVendorCust.PerformClick()
                                With App.Forms.fmAddVendorCust
                                    Assert.True(.VendorRB.Checked)
-                                   .tbName.Text = "Corner Bakery"
+                                   ' Spaces around the name are trimmed for the vendor and its alias alike.
+                                   .tbName.Text = " Corner Bakery "
                                    .tbmemo.Text = "CORNER CAFE"
                                    .ucbAccount.Text = "Meals and Entertainment"
                                    .AddBtn.PerformClick()

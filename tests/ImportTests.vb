@@ -133,6 +133,9 @@ Public Class ImportTests
     Public Sub FiltersTheListsAndSwitchesTheAccount()
         TestEnv.Fresh()
         TestEnv.RunProgram(Sub()
+                               ' A user whose culture writes a decimal comma (-45,67); the file's dates are US.
+                               Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                               CCImportUIProcess.CurrentSettings.QIFFormat = "1"
                                Review("visa.qif")
                                Dim debits = Import.Lbl_DA.Text
                                Import.btnFilterImport.PerformClick()

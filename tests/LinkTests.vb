@@ -9,12 +9,15 @@ Public Class LinkTests
                                App.Forms.fmAccountSel.tsmAbout.PerformClick()
                                App.Forms.fmAccountSel.tsmIndex.PerformClick()
                                App.Forms.fmAccountSel.Button1.PerformClick()
+                               Review("visa.qif")
+                               App.Forms.fmCCImport.tsmiAbout.PerformClick()
                            End Sub)
+        ' The account selection's site item opens the site alone; the import window's opens the home page.
         Assert.Equal({"Unable to open link to Software Vendor (http://127.0.0.1:8765/)",
-                      "Unable to open link to the home page: http://127.0.0.1:8765/?product=eZCreditCardImport&FSPID=0001&BusinessID=0007",
                       "Unable to open link to help: http://127.0.0.1:8765/Help_eZ_Credit_Card_Import.aspx?Subject=AccountSel&FSPID=0001&BusinessID=0007&Type=Home"},
-                     TestEnv.Messages.Take(3))
-        Assert.EndsWith("go to the following site:" & vbCr & "http://127.0.0.1:8765/Purchase.aspx", TestEnv.Messages(3))
+                     TestEnv.Messages.Take(2))
+        Assert.EndsWith("go to the following site:" & vbCr & "http://127.0.0.1:8765/Purchase.aspx", TestEnv.Messages(2))
+        Assert.Equal("Unable to open link to the home page: http://127.0.0.1:8765/?product=eZCreditCardImport&FSPID=0001&BusinessID=0007", TestEnv.Messages.Last)
     End Sub
 
     ''' <summary>QuickBooks is not running at the start: the error page offers Try Again, which connects once it runs.</summary>

@@ -179,7 +179,7 @@ Public Class SettingsTests
         Dim lines = File.ReadAllLines(csv)
         Assert.StartsWith(" ""TimeStamp"", ""TxnID""", lines(0))
         Assert.Contains(lines, Function(l) l.Contains("""T1"",""Add Check"",""Split for Check"",""12.00"",""See Parent"",""Baker Construction"",""Office Supplies"",""paper"""))
-        Assert.Contains(lines, Function(l) l.EndsWith("""T2"",""Add Check"",Shell Oil:Automobile:Fuel:$5.00"))
+        Assert.Contains(lines, Function(l) l.EndsWith("""T2"",""Add Check"",""Shell Oil:Automobile:Fuel:$5.00"""))
     End Sub
 
     ' Job 15: the import list exported to a workbook reads back with its rows.
