@@ -194,7 +194,7 @@ Module CCImportUIProcess
     ''' Reads the saved company files. If this configid has none, it asks the user for details,
     ''' connects once to confirm access, and saves a new row. It then creates the provider if needed
     ''' and begins a session. On failure the error page is shown and one retry is made if the user
-    ''' confirms. Cancelling the company dialog returns False.
+    ''' confirms. Cancelling the company dialog returns False, a working connection True.
     ''' </summary>
     Public Function InitializeQB(configid As Integer) As Boolean
 
@@ -434,7 +434,7 @@ Module CCImportUIProcess
         End Try
 
         log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
-
+        Return True
     End Function
 
 
@@ -578,7 +578,7 @@ Module CCImportUIProcess
         'Initialize QB Settings first
 
         Try
-            InitializeQB(configid)
+            If Not InitializeQB(configid) Then Throw New Exception("User aborted QuickBooks access")
             InitializeConfigSettings(configid)
         Catch ex As Exception
             QBClass.Common.log.Error("Error thrown initializing application", ex)
@@ -638,11 +638,11 @@ Module CCImportUIProcess
             oEndDate = GImportProvider.GetEndDate()
             ' The fetch window is widened by MatchRange days on both sides so matches just outside
             ' the statement period are loaded. With 21 days, a statement for 1 to 31 January
-            ' fetches 11 December to 21 February.
-            tmpEndDate = tmpEndDate.AddDays(CurrentSettings.MatchRange)
+            ' fetches 11 December to 21 February; with "-1" (no date matching) it is not widened.
+            tmpEndDate = tmpEndDate.AddDays(Max(0, Val(CurrentSettings.MatchRange)))
             Dim tmpStartDate As Date = GImportProvider.GetStartDate
             oStartDate = GImportProvider.GetStartDate
-            tmpStartDate = tmpStartDate.AddDays(-CurrentSettings.MatchRange)
+            tmpStartDate = tmpStartDate.AddDays(-Max(0, Val(CurrentSettings.MatchRange)))
             oQBAcctTransactions = GAcctSoftProvider.GetCreditCardTransactions(iQBAcctName, tmpStartDate, tmpEndDate)
 
             ' Runs after the conversions above, so it sees the converted account and mapped names.

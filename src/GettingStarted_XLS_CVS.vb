@@ -67,8 +67,8 @@ Public Class GettingStarted_XLS_CVS
             ' The fallback adds a single entry so the combo is never empty when format lookup
             ' fails.
             Me._fileFormats = New TranMappings.ExcelCSVMappingFilesDataTable
-            Me._fileFormats.AddExcelCSVMappingFilesRow("EVRETIX-Standard Format", "")
-            Logger.log.Error("Error getting the different file CSV,Excel formats.")
+            Me._fileFormats.AddExcelCSVMappingFilesRow("EVRETIX-Standard Format", Me._DefaultFormat)
+            Logger.log.Error("Error getting the different file CSV,Excel formats.", ex)
         End Try
 
         Dim formatView As DataView = New DataView(_fileFormats)

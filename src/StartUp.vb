@@ -84,14 +84,13 @@ Module StartUp
             GConfigFileID = CInt(active(0)("GroupID"))
             GDataMapper.ReadDataMapFile(CStr(GConfigFileID))
         End If
-        ' InitializeSettings logs why QuickBooks was not reached (the user aborted, or it failed twice);
-        ' cancelling a new configuration's company leaves no provider. Either way the program ends.
+        ' InitializeSettings logs why QuickBooks was not reached (the user aborted, cancelled a new
+        ' configuration's company, or it failed twice) and throws; the program then ends.
         Try
             CCImportUIProcess.InitializeSettings(GConfigFileID)
         Catch
             Return
         End Try
-        If CCImportUIProcess.GAcctSoftProvider Is Nothing Then Return
         If My.Settings.DisplayAcctSelect Then
             Dim accountPage As New webGSAcctSel
             accountPage.SetURL()

@@ -141,8 +141,8 @@ Partial Public Class fmCCImport
             ' side. For example, a file from 1 to 31 March with MatchRange 3 gives 26 February to
             ' 3 April. These are set after InitializeBankAcctImport has run, so they do not affect
             ' what that call loads.
-            QBEndDate = FileEndDate.AddDays(CCImportUIProcess.CurrentSettings.MatchRange)
-            QBStartDate = FileStartDate.AddDays(-CCImportUIProcess.CurrentSettings.MatchRange)
+            QBEndDate = FileEndDate.AddDays(Max(0, Val(CCImportUIProcess.CurrentSettings.MatchRange)))
+            QBStartDate = FileStartDate.AddDays(-Max(0, Val(CCImportUIProcess.CurrentSettings.MatchRange)))
 
             MatchedNbrLbl.Text = CCImportUIProcess.GMatchNbr
 

@@ -119,6 +119,7 @@ Partial Public Class fmCCImport
                         row.Cells("Status").Value = "Error"
                         ErrNbr += 1
                         ErrRow = True
+                        cont.Dispose()
                         Exit While
                     Else
                         warnForMatch = Not cont.CheckBox.Checked
@@ -164,7 +165,8 @@ Partial Public Class fmCCImport
                 ' reaching the accounting software.
                 If TransactionsRow.Billable And String.IsNullOrEmpty(TransactionsRow.CustomerJob) Then
                     ErrorOccurred = True
-                    ErrNbr += 1
+                    ' A row already counted for its missing account is not counted twice.
+                    If Not ErrRow Then ErrNbr += 1
                     ErrRow = True
                     row.ToolTipText = "Please set the Customer to Bill.  Customer is required for a billable item."
                     row.Cells("Message").Value = "Please set the Customer to Bill.  Customer is required for a billable item."

@@ -95,11 +95,11 @@ Partial Public Class fmCCImport
                 If ugQBData.ActiveRow.Cells("Amount").Value = ugImportTransactions.ActiveRow.Cells("Amount").Value Then
                     ugImportTransactions.ActiveRow.Cells("AcctSoftID").Value = ugQBData.ActiveRow.Cells("AcctSoftID").Value
                     ' A row that is already Matched keeps its status and count, even though its
-                    ' AcctSoftID has just been overwritten.
+                    ' AcctSoftID has just been overwritten. A Multi-Matched row is already counted.
                     If ugImportTransactions.ActiveRow.Cells("Status").Value = "Unmatched" Or ugImportTransactions.ActiveRow.Cells("Status").Value = "Multi-Matched" Then
 
+                        If ugImportTransactions.ActiveRow.Cells("Status").Value = "Unmatched" Then GMatchNbr = GMatchNbr + 1
                         ugImportTransactions.ActiveRow.Cells("Status").Value = "Matched"
-                        GMatchNbr = GMatchNbr + 1
                         ugImportTransactions.ActiveRow.Cells("Action").Value = False
                         MatchedNbrLbl.Text = GMatchNbr.ToString
                     End If

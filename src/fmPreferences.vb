@@ -150,9 +150,10 @@ Partial Public Class fmPreferences
             Me.Hide()
 
         Catch ex As Exception
-            ' The form stays open with no message shown. Values assigned to CurrentSettings before
+            ' The form stays open and the user is told. Values assigned to CurrentSettings before
             ' the failure stay changed in memory.
             Logger.log.Error("Error saving preferences. ", ex)
+            MsgBox("Your settings could not be saved: " & ex.Message, MsgBoxStyle.Exclamation, "Error")
         End Try
         Logger.log.Debug("Exit:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
     End Sub

@@ -46,7 +46,7 @@ Public Class fmauditlog
             G_AuditlogTable = G_AuditLog.Read
 
             ' For an empty table no DataView is made and AuditLogDV stays Nothing, which
-            ' Filter_Btn_Click checks for.
+            ' Filter_Btn_Click and Export_Btn_Click check for.
             If G_AuditlogTable.Count > 0 Then
                 AuditLogDV = New DataView(G_AuditlogTable)
                 AuditLog_DGV.DataSource = AuditLogDV
@@ -94,7 +94,7 @@ Public Class fmauditlog
                     DetailString = DetailString & " ""TimeStamp"", ""TxnID"", ""Action"", ""Summary"", ""Amount"", ""QB Account"", ""Cust/Payee"", ""Exp/Inc Account"" , ""Bank File Data"" "
                     oWrite.WriteLine(DetailString)
 
-                    For i As Integer = 0 To AuditLogDV.Count - 1
+                    For i As Integer = 0 To If(AuditLogDV?.Count, 0) - 1
                         Dim rowView As DataRowView = AuditLogDV(i)
                         DetailString = ""
                         ' This three-column prefix ends in a comma and goes to WriteDetails before

@@ -59,7 +59,7 @@ Public Class webGSAcctSel
         End If
         ' A page without hdnStatus (an image or frame) leaves the form open; a Success page carries hdnAction.
         If doc.GetElementById("hdnStatus")?.GetAttribute("Value") = "Success" Then
-            If doc.GetElementById("hdnAction").GetAttribute("Value") = "DontShow" Then
+            If doc.GetElementById("hdnAction")?.GetAttribute("Value") = "DontShow" Then
                 ' Saved at once so the choice outlasts a restart.
                 My.Settings.DisplayAcctSelect = False
                 My.Settings.Save()

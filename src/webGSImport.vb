@@ -91,9 +91,9 @@ Public Class webGSImport
 
             'Save the don't show again setting
             If temp.GetElementById("cbxDontShow") IsNot Nothing Then
-                ' Only the value "on" turns DisplayAcctSelect off.
+                ' Only the value "on" turns DisplaygsReview off.
                 If wbImport.Document.GetElementById("cbxDontShow").GetAttribute("Value") = "on" Then
-                    My.Settings.DisplayAcctSelect = False
+                    My.Settings.DisplaygsReview = False
                     My.Settings.Save()
                 End If
             End If

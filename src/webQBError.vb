@@ -58,7 +58,7 @@ Public Class webQBError
         ' Until the page's hdnStatus reads Success (a page without it never does) the dialog stays open.
         If doc.GetElementById("hdnStatus")?.GetAttribute("Value") = "Success" Then
             ' OK only for TryAgain; any other action on a successful page gives Cancel.
-            If doc.GetElementById("hdnAction").GetAttribute("Value") = "TryAgain" Then
+            If doc.GetElementById("hdnAction")?.GetAttribute("Value") = "TryAgain" Then
                 Me.DialogResult = DialogResult.OK
             Else
                 Me.DialogResult = DialogResult.Cancel

@@ -54,6 +54,8 @@ Public Class ImportTests
                                sel.OpenImportFileDlg.FileName = Path.Combine(TestEnv.DataDir, "visa.csv")
                                GetType(FileDialog).GetMethod("OnFileOk", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sel.OpenImportFileDlg, {New CancelEventArgs})
                                sel.ucbCCAccts.Value = "Visa Card"
+                               ' Date matching off ("-1") still fetches the statement's first day.
+                               CCImportUIProcess.CurrentSettings.MatchRange = "-1"
                                sel.ReviewBtn.PerformClick()
                                Assert.True(Import.Visible)
                                Assert.Equal("SHELL OIL 1234|CORNER CAFE 77|RETURNED GOODS", Memos(Import.ugImportTransactions))

@@ -86,6 +86,7 @@ Public Class SettingsTests
         TestEnv.RunProgram(Sub() shown = True)
         Assert.False(shown)
         Assert.DoesNotContain(Configuration.ReadQBSettings(TestEnv.Folder), Function(r) r.ConfigID = 2)
+        Assert.False(File.Exists(Path.Combine(TestEnv.Folder, Configuration.ImportSettingsFile)))
     End Sub
 
     ' Job 12: every setting saved survives a reopen and a restart, and the date order reads the file.
@@ -96,6 +97,16 @@ Public Class SettingsTests
                                App.Forms.fmAccountSel.tsmiSetPreferences.PerformClick()
                                With App.Forms.fmPreferences
                                    Assert.Equal({"Company 1"}, .ugdCompanyFiles.Rows.Cast(Of UltraGridRow).Select(Function(r) CStr(r.Cells("DisplayName").Value)))
+                                   ' A data folder that cannot be written is reported; a writable one then saves.
+                                   .utabPreferences.SelectedTab = .utabPreferences.Tabs(4)
+                                   For Each folder In {"/proc", TestEnv.Folder}
+                                       .DataMapFolderDlg.SelectedPath = folder
+                                       WhenShown(Of Form)(Sub(f) Descendants(f).OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(), Function(f) f.GetType.Name = "DialogForm")
+                                       .ImportBrowseBtn.PerformClick()
+                                       .ubSave.PerformClick()
+                                   Next
+                                   Assert.StartsWith("Your settings could not be saved:", TestEnv.Messages(0))
+                                   .Show()
                                    .UKFormatRB.Checked = True
                                    .Cleared_CB.SelectedIndex = 2
                                    .MatchDays.Value = 10
