@@ -279,7 +279,7 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Exit:" & Reflection.MethodInfo.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub BankAcctImportForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub fmCCImport_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Logger.log.Debug("Enter:" & Reflection.MethodInfo.GetCurrentMethod.Name)
         ' Closing the form ends the whole application unless GNewFile is set. In that case the
         ' flag is cleared, so the next close exits.

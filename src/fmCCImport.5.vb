@@ -435,25 +435,25 @@ Partial Public Class fmCCImport
                                            False)
                     fmSplit.ShowDialog()
 
-                    Dim objExplanationXML As String
+                    Dim sDepositList As String
 
                     ' Nothing here with ClearSplit False means the dialog changed nothing, and the
                     ' row is left as it was.
                     objSplitTransactions = fmSplit.GetSplits()
-                    objExplanationXML = ""
+                    sDepositList = ""
 
                     If objSplitTransactions IsNot Nothing Then
                         Dim objSplitIdx As Integer
 
                         ' Each split's ToString goes on its own line. For example, two splits give
                         ' "<DEPOSITLIST>s1" CRLF "s2" CRLF "</DEPOSITLIST>".
-                        objExplanationXML = "<DEPOSITLIST>"
+                        sDepositList = "<DEPOSITLIST>"
                         For objSplitIdx = 0 To objSplitTransactions.Count - 1
-                            objExplanationXML = objExplanationXML + objSplitTransactions(objSplitIdx).ToString + vbCrLf
+                            sDepositList = sDepositList + objSplitTransactions(objSplitIdx).ToString + vbCrLf
                         Next
-                        objExplanationXML = objExplanationXML + "</DEPOSITLIST>"
+                        sDepositList = sDepositList + "</DEPOSITLIST>"
 
-                        _ugImportTransMouseCell.Row.Cells("TranItems").Value = objExplanationXML
+                        _ugImportTransMouseCell.Row.Cells("TranItems").Value = sDepositList
                         ' "-split-" is the marker both branches test. The cells holding it are
                         ' disabled so they cannot be overwritten while a split is stored in
                         ' TranItems.
@@ -500,7 +500,7 @@ Partial Public Class fmCCImport
 
 #Region "Form Sizing Process"
 
-    Private Sub fmAcctImport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub fmCCImport_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
         ' Size is saved only in the normal window state, so a maximized or minimized size is never
@@ -513,7 +513,7 @@ Partial Public Class fmCCImport
         log.Debug("Exit:" + MethodBase.GetCurrentMethod.Name)
     End Sub
 
-    Private Sub fmAcctImport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub fmCCImport_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         log.Debug("Enter:" + MethodBase.GetCurrentMethod.Name)
 
         Me.Size = My.Settings.fmCCImportsize

@@ -107,26 +107,26 @@ Partial Public Class fmCCImport
 
         Dim filter As New ArrayList
 
-        Dim tStr As String = ""
-        Dim dFilter As String = ""
+        Dim memoFilter As String = ""
+        Dim dateFilter As String = ""
         Dim statusfilter As String = ""
 
         filter.Add("TranDate > '" & startdate.ToShortDateString & "'")
-        dFilter = "TranDate >= '" & startdate.ToShortDateString & "' AND TranDate <= '" & enddate.ToShortDateString & "'"
+        dateFilter = "TranDate >= '" & startdate.ToShortDateString & "' AND TranDate <= '" & enddate.ToShortDateString & "'"
 
-        Dim fArray() As String
+        Dim memoTerms() As String
         Dim AddAmt As Decimal
         Dim subAmt As Decimal
         Dim CreditNbr As Integer
         Dim DebitNbr As Integer
         If description.Length > 0 Then
-            fArray = description.Split(","c)
-            For n As Integer = 0 To fArray.Length - 1
-                tStr += " OR  Memo like '%" & FilterSafeString(fArray(n)) & "%'"
+            memoTerms = description.Split(","c)
+            For n As Integer = 0 To memoTerms.Length - 1
+                memoFilter += " OR  Memo like '%" & FilterSafeString(memoTerms(n)) & "%'"
             Next
             ' Strips the leading " OR  " (five characters) from the first memo term. For example,
             ' "fuel,hotel" becomes " AND (Memo like '%fuel%' OR  Memo like '%hotel%') ".
-            tStr = " AND (" & tStr.Substring(5, tStr.Length - 5) & ") "
+            memoFilter = " AND (" & memoFilter.Substring(5, memoFilter.Length - 5) & ") "
 
         End If
 
@@ -157,7 +157,7 @@ Partial Public Class fmCCImport
         ' Unmatched plus Error becomes "AND (Status like 'Unmatched'  OR Status like 'Error' ) ".
         statusfilter = "AND (" & statusfilter.Substring(4, statusfilter.Length - 4) & ") "
 
-        _dvImportTrans.RowFilter = dFilter & tStr & statusfilter
+        _dvImportTrans.RowFilter = dateFilter & memoFilter & statusfilter
 
         GMatchNbr = 0
         GImportNbr = 0
@@ -170,28 +170,28 @@ Partial Public Class fmCCImport
         CreditNbr = 0
         DebitNbr = 0
         ' Totals are read from the grid rows rather than from _dvImportTrans.
-        For Each QBRow As UltraGridRow In ugImportTransactions.Rows
+        For Each importRow As UltraGridRow In ugImportTransactions.Rows
             ' Only positive amounts count as credits; zero amounts fall into the debit total and
             ' count.
-            If QBRow.Cells("Amount").Value > 0 Then
-                AddAmt += QBRow.Cells("Amount").Value
+            If importRow.Cells("Amount").Value > 0 Then
+                AddAmt += importRow.Cells("Amount").Value
                 CreditNbr += 1
             Else
-                subAmt += QBRow.Cells("Amount").Value
+                subAmt += importRow.Cells("Amount").Value
                 DebitNbr += 1
             End If
 
             ' Matched and Multi-Matched both count toward the matched total.
-            If QBRow.Cells("Status").Value.Equals("Matched") = True Or QBRow.Cells("Status").Value.Equals("Multi-Matched") = True Then
+            If importRow.Cells("Status").Value.Equals("Matched") = True Or importRow.Cells("Status").Value.Equals("Multi-Matched") = True Then
                 GMatchNbr += 1
-            ElseIf QBRow.Cells("Status").Value.Equals("Imported") = True Then
+            ElseIf importRow.Cells("Status").Value.Equals("Imported") = True Then
                 GImportNbr += 1
-            ElseIf QBRow.Cells("Status").Value.Equals("Error") = True Then
+            ElseIf importRow.Cells("Status").Value.Equals("Error") = True Then
                 ' Error rows get the row's Message as tooltip and a salmon gradient. Other rows
                 ' are not restyled here.
-                QBRow.ToolTipText = QBRow.Cells("Message").Value
-                QBRow.Appearance.BackColor2 = Color.Salmon
-                QBRow.Appearance.BackGradientStyle = Infragistics.Win.GradientStyle.Vertical
+                importRow.ToolTipText = importRow.Cells("Message").Value
+                importRow.Appearance.BackColor2 = Color.Salmon
+                importRow.Appearance.BackGradientStyle = Infragistics.Win.GradientStyle.Vertical
             End If
         Next
         MatchedNbrLbl.Text = GMatchNbr
@@ -245,8 +245,8 @@ Partial Public Class fmCCImport
         Dim DebitNbr As Integer
         ' Sentinels sit outside any real range so the first row replaces both. On an empty view
         ' the labels show 1/1/2400 as start and 1/1/1900 as end.
-        Dim GEndDate As Date = New Date(1900, 1, 1)
-        Dim GStartDate As Date = New Date(2400, 1, 1)
+        Dim lastTranDate As Date = New Date(1900, 1, 1)
+        Dim firstTranDate As Date = New Date(2400, 1, 1)
 
         AddAmt = 0
         subAmt = 0
@@ -267,19 +267,19 @@ Partial Public Class fmCCImport
                 GImportNbr += 1
             End If
             'Get start and end date for display
-            If GStartDate > dataRow("TranDate") Then
-                GStartDate = dataRow("TranDate")
+            If firstTranDate > dataRow("TranDate") Then
+                firstTranDate = dataRow("TranDate")
             End If
-            If GEndDate < dataRow("TranDate") Then
-                GEndDate = dataRow("TranDate")
+            If lastTranDate < dataRow("TranDate") Then
+                lastTranDate = dataRow("TranDate")
             End If
         Next
         MatchedNbrLbl.Text = GMatchNbr
         TransNbrLbl.Text = GTransactionNbr
         ImportNbrLbl.Text = GImportNbr
 
-        lblenddate.Text = GEndDate.ToShortDateString
-        lblstartdate.Text = GStartDate.ToShortDateString
+        lblenddate.Text = lastTranDate.ToShortDateString
+        lblstartdate.Text = firstTranDate.ToShortDateString
 
         Lbl_CA.Text = AddAmt.ToString("C2")
         Lbl_CNbr.Text = CreditNbr.ToString
@@ -476,7 +476,7 @@ Partial Public Class fmCCImport
                 Memo = _ugImportTransMouseCell.Row.Cells("Memo").Value
                 Amount = _ugImportTransMouseCell.Row.Cells("Amount").Value
                 'line item name will start with Payee on return
-                If Decimal.Parse(CStr(Amount)) > 0 Then
+                If Amount > 0 Then
                     Type = "Customer"
                 Else
                     Type = "Vendor"

@@ -118,15 +118,15 @@ Partial Public Class fmCCImport
                 dTotal = dTotal + dr.Cells("Amount").Value
             Next
             If dTotal = ugImportTransactions.ActiveRow.Cells("Amount").Value Then
-                Dim sTotal As String
-                sTotal = ""
+                Dim sAcctSoftIDs As String
+                sAcctSoftIDs = ""
                 For Each dr As Infragistics.Win.UltraWinGrid.UltraGridRow In ugQBData.Selected.Rows
-                    sTotal = sTotal + dr.Cells("AcctSoftID").Value + ","
+                    sAcctSoftIDs = sAcctSoftIDs + dr.Cells("AcctSoftID").Value + ","
                 Next
                 ' Drops the trailing comma, so IDs 12 and 15 are stored as "12,15". Selected.Rows
                 ' is non-empty in this branch, so the string always has at least one ID.
-                sTotal = sTotal.Substring(0, sTotal.Length - 1)
-                ugImportTransactions.ActiveRow.Cells("AcctSoftID").Value = sTotal
+                sAcctSoftIDs = sAcctSoftIDs.Substring(0, sAcctSoftIDs.Length - 1)
+                ugImportTransactions.ActiveRow.Cells("AcctSoftID").Value = sAcctSoftIDs
                 If ugImportTransactions.ActiveRow.Cells("Status").Value = "Unmatched" Or ugImportTransactions.ActiveRow.Cells("Status").Value = "Multi-Matched" Then
                     ' In this branch only a row leaving Unmatched adds to GMatchNbr. A
                     ' Multi-Matched row becomes Matched without changing the count.
@@ -303,10 +303,10 @@ Partial Public Class fmCCImport
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod.Name)
 
         Try
-            Dim sAmt As Decimal
+            Dim decAmt As Decimal
             Dim dDeposit As Date
             Dim sDepositItems As String
-            Dim alSelectedBill As String
+            Dim sSelectedBills As String
 
 
             If Not _ugImportTransMouseCell Is Nothing Then
@@ -314,10 +314,10 @@ Partial Public Class fmCCImport
                 ' An imported row can only be viewed again, and only if bills were applied to it.
                 If _ugImportTransMouseCell.Row.Cells("Status").Value.Equals("Imported") Then
                     If _ugImportTransMouseCell.Row.Cells("Account").Value.Equals("---Bills Applied---") Then
-                        sAmt = _ugImportTransMouseCell.Row.Cells("Amount").Value
+                        decAmt = _ugImportTransMouseCell.Row.Cells("Amount").Value
                         dDeposit = _ugImportTransMouseCell.Row.Cells("TranDate").Value
                         sDepositItems = _ugImportTransMouseCell.Row.Cells("TranItems").Value
-                        fmBill.ShowDialog(sAmt, dDeposit, sDepositItems, _ugImportTransMouseCell.Row.Cells("Payee").Value.ToString)
+                        fmBill.ShowDialog(decAmt, dDeposit, sDepositItems, _ugImportTransMouseCell.Row.Cells("Payee").Value.ToString)
                     Else
                         MsgBox("Transaction has already been imported without applying an bill.", MsgBoxStyle.Information)
                     End If
@@ -328,13 +328,13 @@ Partial Public Class fmCCImport
                     If String.IsNullOrEmpty(_ugImportTransMouseCell.Row.Cells("Payee").Value.ToString) Then
                         MsgBox("Please select a payee before proceeding.", MsgBoxStyle.Information, "Informational")
                     Else
-                        sAmt = _ugImportTransMouseCell.Row.Cells("Amount").Value
+                        decAmt = _ugImportTransMouseCell.Row.Cells("Amount").Value
                         dDeposit = _ugImportTransMouseCell.Row.Cells("TranDate").Value
                         sDepositItems = _ugImportTransMouseCell.Row.Cells("TranItems").Value
-                        fmBill.ShowDialog(sAmt, dDeposit, sDepositItems, _ugImportTransMouseCell.Row.Cells("Payee").Value.ToString)
+                        fmBill.ShowDialog(decAmt, dDeposit, sDepositItems, _ugImportTransMouseCell.Row.Cells("Payee").Value.ToString)
                         ' Makes this form top-level again after the modal bill dialog closes.
                         Me.TopLevel = True
-                        alSelectedBill = fmBill.GetSelectedBills
+                        sSelectedBills = fmBill.GetSelectedBills
                         Dim SourceName As String
                         Dim DefaultCategory As String
                         Dim invList As ArrayList = Nothing
@@ -342,8 +342,8 @@ Partial Public Class fmCCImport
                         ' A non-empty selection wraps the bills in BillList tags and makes the row
                         ' a Bill Payment. Account and Payee are locked so the applied bills stay
                         ' tied to that payee.
-                        If Not String.IsNullOrEmpty(alSelectedBill) Then
-                            _ugImportTransMouseCell.Row.Cells("TranItems").Value = "<BillList>" & vbNewLine & alSelectedBill & vbNewLine & "</BillList>"
+                        If Not String.IsNullOrEmpty(sSelectedBills) Then
+                            _ugImportTransMouseCell.Row.Cells("TranItems").Value = "<BillList>" & vbNewLine & sSelectedBills & vbNewLine & "</BillList>"
                             _ugImportTransMouseCell.Row.Cells("Account").Value = "---Bills Applied---"
                             _ugImportTransMouseCell.Row.Cells("Account").Activation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
                             _ugImportTransMouseCell.Row.Cells("Payee").Activation = Infragistics.Win.UltraWinGrid.Activation.NoEdit
