@@ -6,7 +6,7 @@ Public Class GettingStarted_XLS_CVS
     Public ReadOnly Property SelectedFormat As String
         Get
             ' Empty combo text means no choice, so the standard format path is used.
-            If String.IsNullOrEmpty(ucFileFormat.Text.ToString) Then
+            If String.IsNullOrEmpty(ucFileFormat.Text) Then
                 Return _DefaultFormat
             End If
 

@@ -83,14 +83,14 @@ Public Class fmAddModQBFile
     ''' <summary>
     ''' Call this after ShowDialog returns OK, because only then have the fields passed ValidData.
     ''' </summary>
-    Public Sub GetData(ByRef companyfilename As String, ByRef description As String, ByRef fullfilename As String, ByRef version As String, ByRef year As String, ByRef country As String)
+    Public Sub GetData(ByRef companyName As String, ByRef description As String, ByRef fullfilename As String, ByRef version As String, ByRef year As String, ByRef country As String)
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         description = TB_description.Text
         ' The dialog has no file name field, so this always comes back empty.
         fullfilename = ""
         version = CB_QBVersion.Text
         year = CB_QBYear.Text
-        companyfilename = TB_CompanyName.Text
+        companyName = TB_CompanyName.Text
         country = cbCountryVersion.Text
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub

@@ -327,7 +327,7 @@ Public Class fmAddVendorCust
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub Name_TB_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbName.TextChanged
+    Private Sub tbName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbName.TextChanged
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         If cbIncludeAlias.Checked Then
             ' The read-only payee box mirrors the name only while an alias is being saved.
@@ -486,7 +486,7 @@ Public Class fmAddVendorCust
         Logger.log.Debug("Exit:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbCustomersJobs_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucCustomerJob.FilterRow
+    Private Sub ucCustomerJob_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucCustomerJob.FilterRow
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
 
         ' With no text typed, every customer/job row stays visible.

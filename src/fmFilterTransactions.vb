@@ -25,7 +25,7 @@ Public Class fmFilterTransactions
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
 
         ' The pickers use the short format, so both parsed dates have no time of day.
-        fmCCImport.FilterTranactions(Date.Parse(CStr(dtpStart.Text)), Date.Parse(CStr(dtpEnd.Text)), tbDescription.Text, cbxMatched.Checked, cbxUnmatched.Checked, cbxImported.Checked, cbxError.Checked, cbMultiMatch.Checked)
+        fmCCImport.FilterTranactions(Date.Parse(dtpStart.Text), Date.Parse(dtpEnd.Text), tbDescription.Text, cbxMatched.Checked, cbxUnmatched.Checked, cbxImported.Checked, cbxError.Checked, cbMultiMatch.Checked)
         ' Hiding keeps this instance and its settings for the next showing.
         Me.Hide()
 

@@ -32,7 +32,7 @@ Public Class fmGSWelcome
         InitializeConfig()
     End Sub
 
-    Private Sub GettingStartedForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub fmGSWelcome_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'User decides not to start creating registration profile.
         StartUp.ExitApp = True
         CCImportUIProcess.CloseApplication()

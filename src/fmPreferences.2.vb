@@ -8,7 +8,7 @@ Imports System.Reflection
 Partial Public Class fmPreferences
     Inherits System.Windows.Forms.Form
 
-    Private Sub expaccountchbox_CheckedChanged(sender As Object, e As EventArgs) Handles cbExpAccount.CheckedChanged
+    Private Sub cbExpAccount_CheckedChanged(sender As Object, e As EventArgs) Handles cbExpAccount.CheckedChanged
         If cbExpAccount.Checked Then
             ucbExpAccount.Enabled = True
         Else
@@ -147,7 +147,7 @@ Partial Public Class fmPreferences
     ''' <summary>
     ''' Matches against the income account's text only.
     ''' </summary>
-    Private Sub ucbAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbIncAccount.FilterRow
+    Private Sub ucbIncAccount_FilterRow(sender As Object, e As Infragistics.Win.UltraWinGrid.FilterRowEventArgs) Handles ucbIncAccount.FilterRow
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
         If e.Row.Cells("FullName").Value.ToString.ToUpper.Contains(ucbIncAccount.Text.ToUpper) Then
             e.RowFilteredOut = False
@@ -157,15 +157,15 @@ Partial Public Class fmPreferences
         Logger.log.Debug("Exit:" & MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub ucbAccount_LostFocus(sender As Object, e As EventArgs) Handles ucbIncAccount.LostFocus
+    Private Sub ucbIncAccount_LostFocus(sender As Object, e As EventArgs) Handles ucbIncAccount.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
-        Dim ListView1 As New DataView(AcctList)
+        Dim matchView As New DataView(AcctList)
         ' FilterSafeString escapes the typed text before it goes into the filter expression. No
         ' wildcards are added, so only a whole FullName matches.
-        ListView1.RowFilter = "FullName like '" & FilterSafeString(ucbIncAccount.Text) & "'"
+        matchView.RowFilter = "FullName like '" & FilterSafeString(ucbIncAccount.Text) & "'"
         ' Count <> 1 rejects both a name with no match and one that matches more than one row.
         ' Empty text is accepted and leaves no account chosen.
-        If ListView1.Count <> 1 And ucbIncAccount.Text.Length > 0 Then
+        If matchView.Count <> 1 And ucbIncAccount.Text.Length > 0 Then
             MessageBox.Show("Account entered, '" & ucbIncAccount.Text & "' does not exist.  Please select from the list.", "Invalid Data")
 
             ' Clearing and refocusing makes the user pick a listed name before moving on.
@@ -176,10 +176,10 @@ Partial Public Class fmPreferences
     End Sub
     Private Sub ucbClass_LostFocus(sender As Object, e As EventArgs) Handles ucbClass.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
-        Dim ListView1 As New DataView(ClassList)
-        ListView1.RowFilter = "FullName like '" & FilterSafeString(ucbClass.Text) & "'"
+        Dim matchView As New DataView(ClassList)
+        matchView.RowFilter = "FullName like '" & FilterSafeString(ucbClass.Text) & "'"
         ' Same rule as the account check: exactly one matching class, or an empty box.
-        If ListView1.Count <> 1 And ucbClass.Text.Length > 0 Then
+        If matchView.Count <> 1 And ucbClass.Text.Length > 0 Then
             MessageBox.Show("Class entered, '" & ucbClass.Text & "' does not exist.  Please select from the list.", "Invalid Data")
 
             ucbClass.Text = ""
@@ -190,10 +190,10 @@ Partial Public Class fmPreferences
 
     Private Sub ucbPayee_LostFocus(sender As Object, e As EventArgs) Handles ucbPayee.LostFocus
         Logger.log.Debug("Enter:" & MethodBase.GetCurrentMethod().Name)
-        Dim ListView1 As New DataView(PayeeList)
-        ListView1.RowFilter = "FullName like '" & FilterSafeString(ucbPayee.Text) & "'"
+        Dim matchView As New DataView(PayeeList)
+        matchView.RowFilter = "FullName like '" & FilterSafeString(ucbPayee.Text) & "'"
         ' Same rule: exactly one matching payee, or an empty box.
-        If ListView1.Count <> 1 And ucbPayee.Text.Length > 0 Then
+        If matchView.Count <> 1 And ucbPayee.Text.Length > 0 Then
             MessageBox.Show("Payee entered, '" & ucbPayee.Text & "' does not exist.  Please select from the list.", "Invalid Data")
             ucbPayee.Text = ""
             ucbPayee.Focus()

@@ -290,14 +290,14 @@ Partial Public Class fmPreferences
             MatchDays.Value = Decimal.Parse(CurrentSettings.MatchRange)
 
             'default the cleared status to Pending for now
-            If CurrentSettings.CleaingStatus = "1" Or String.IsNullOrEmpty(CurrentSettings.CleaingStatus) Then
+            If CurrentSettings.CleaingStatus = BankAcctCommon.CCTransactionStatus.NotCleared.ToString("D") Or String.IsNullOrEmpty(CurrentSettings.CleaingStatus) Then
                 ' The indexes assume the combo items are ordered non-cleared, pending, cleared. A
                 ' null or empty status selects Pending, and any other stored text leaves the
                 ' current selection unchanged.
                 Cleared_CB.SelectedIndex = 1
-            ElseIf CurrentSettings.CleaingStatus = "0" Then
+            ElseIf CurrentSettings.CleaingStatus = BankAcctCommon.CCTransactionStatus.New_T_Status.ToString("D") Then
                 Cleared_CB.SelectedIndex = 0
-            ElseIf CurrentSettings.CleaingStatus = "2" Then
+            ElseIf CurrentSettings.CleaingStatus = BankAcctCommon.CCTransactionStatus.Cleared.ToString("D") Then
                 Cleared_CB.SelectedIndex = 2
             End If
 
@@ -352,7 +352,7 @@ Partial Public Class fmPreferences
     ''' <summary>
     ''' Routes the title-bar Help button to the Preferences help topic.
     ''' </summary>
-    Private Sub fmImportPreferences_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
+    Private Sub fmPreferences_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         Logger.log.Debug("Enter:" & System.Reflection.MethodInfo.GetCurrentMethod.Name)
         ShowHelp("Preferences", "Window")
         ' Cancelling the event stops Windows Forms from switching to the question-mark help
@@ -382,10 +382,7 @@ Partial Public Class fmPreferences
         End If
     End Sub
 
-    ''' <summary>
-    ''' Despite the name, this handles only the income account checkbox and combo.
-    ''' </summary>
-    Private Sub accountchbox_CheckedChanged(sender As Object, e As EventArgs) Handles cbIncAccount.CheckedChanged
+    Private Sub cbIncAccount_CheckedChanged(sender As Object, e As EventArgs) Handles cbIncAccount.CheckedChanged
         If cbIncAccount.Checked Then
             ucbIncAccount.Enabled = True
         Else

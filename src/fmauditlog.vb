@@ -83,39 +83,39 @@ Public Class fmauditlog
     Private Sub Export_Btn_Click(sender As Object, e As EventArgs) Handles Export_Btn.Click
         Logger.log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Try
-            Dim DetailString As String
-            Dim SummaryString As String
-            DetailString = ""
-            SummaryString = ""
+            Dim EntryLine As String
+            Dim DetailLines As String
+            EntryLine = ""
+            DetailLines = ""
             If SaveFileDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim oWrite As StreamWriter
                 oWrite = New StreamWriter(SaveFileDlg.FileName, False)
                 Try
-                    DetailString = DetailString & " ""TimeStamp"", ""TxnID"", ""Action"", ""Summary"", ""Amount"", ""QB Account"", ""Cust/Payee"", ""Exp/Inc Account"" , ""Bank File Data"" "
-                    oWrite.WriteLine(DetailString)
+                    EntryLine = EntryLine & " ""TimeStamp"", ""TxnID"", ""Action"", ""Summary"", ""Amount"", ""QB Account"", ""Cust/Payee"", ""Exp/Inc Account"" , ""Bank File Data"" "
+                    oWrite.WriteLine(EntryLine)
 
                     For i As Integer = 0 To If(AuditLogDV?.Count, 0) - 1
                         Dim rowView As DataRowView = AuditLogDV(i)
-                        DetailString = ""
+                        EntryLine = ""
                         ' This three-column prefix ends in a comma and goes to WriteDetails before
                         ' Title is added, so detail lines repeat TimeStamp, TxnID and Action and
                         ' put their own label in the Summary column.
-                        DetailString = DetailString + """" + rowView("TimeStamp") + """,""" + rowView("FK_TRNID") + """,""" + rowView("Action") + ""","
+                        EntryLine = EntryLine + """" + rowView("TimeStamp") + """,""" + rowView("FK_TRNID") + """,""" + rowView("Action") + ""","
                         If Not rowView("Details") Is DBNull.Value Then
                             If rowView("Details").ToString().Length > 0 Then
-                                SummaryString = WriteDetails(rowView("Details"), DetailString)
+                                DetailLines = WriteDetails(rowView("Details"), EntryLine)
                             End If
                         End If
 
-                        DetailString = DetailString + """" + rowView("Title").ToString.Replace("""", """""") + """"
-                        oWrite.WriteLine(DetailString)
+                        EntryLine = EntryLine + """" + rowView("Title").ToString.Replace("""", """""") + """"
+                        oWrite.WriteLine(EntryLine)
                         ' The detail text already ends in vbCrLf, so both branches leave one blank
                         ' line after each entry group.
-                        If SummaryString.Length > 0 Then
-                            oWrite.WriteLine(SummaryString)
+                        If DetailLines.Length > 0 Then
+                            oWrite.WriteLine(DetailLines)
                             ' Cleared here because it is set only when Details has text, and the
                             ' next entry must not reuse it.
-                            SummaryString = ""
+                            DetailLines = ""
                         Else
                             oWrite.WriteLine("")
                         End If

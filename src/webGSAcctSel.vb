@@ -22,21 +22,21 @@ Public Class webGSAcctSel
     Public Sub SetURL()
         Logger.log.Debug("Enter:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         Dim vURL As String
-        Dim vRegName As String
+        Dim vProductName As String
         Dim vFSPID As Int32
 
         ' FSPID must parse as a whole number; it is padded to four digits, so 7 becomes "0007".
-        vFSPID = Int32.Parse(CStr(AppConfig.GFIConfig.FSPID))
-        vRegName = My.Application.Info.ProductName.Replace(" ", "")
+        vFSPID = Int32.Parse(AppConfig.GFIConfig.FSPID)
+        vProductName = My.Application.Info.ProductName.Replace(" ", "")
         ' FI_CS_URL is joined with no separator added, so it must end with one; spaces are dropped
         ' from the product name, so "Card Import" becomes "CardImport".
-        vURL = AppConfig.GFIConfig.FI_CS_URL + vRegName + "/gsAcctSel.aspx?FSPID=" + vFSPID.ToString("0000") + "&ProductName=" + vRegName
+        vURL = AppConfig.GFIConfig.FI_CS_URL + vProductName + "/gsAcctSel.aspx?FSPID=" + vFSPID.ToString("0000") + "&ProductName=" + vProductName
         Me.wbAcctSel.Navigate(vURL)
 
         Logger.log.Debug("Exit:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub wbReg_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles wbAcctSel.DocumentCompleted
+    Private Sub wbAcctSel_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles wbAcctSel.DocumentCompleted
         Logger.log.Debug("Enter:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
 
         Dim doc As HtmlDocument = CType(sender, WebBrowser).Document
@@ -82,7 +82,7 @@ Public Class webGSAcctSel
             End If
         End If
     End Sub
-    Private Sub wbRegistration_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub webGSAcctSel_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         Logger.log.Debug("Showing QB Access Error page.")
     End Sub
 End Class

@@ -27,7 +27,7 @@ Public Class webGSImport
 
         Dim NavigateURL As String
         ' Throws if FSPID is not integer text.
-        Dim fspid As Integer = Integer.Parse(CStr(AppConfig.GFIConfig.FSPID))
+        Dim fspid As Integer = Integer.Parse(AppConfig.GFIConfig.FSPID)
         Dim productname As String = My.Application.Info.ProductName.Replace(" ", "")
 
 
@@ -39,36 +39,36 @@ Public Class webGSImport
         Logger.log.Debug("Exit:" + Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
 
-    Private Sub wbReg_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles wbImport.DocumentCompleted
+    Private Sub wbImport_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles wbImport.DocumentCompleted
         Logger.log.Debug("Enter:" + Reflection.MethodBase.GetCurrentMethod().Name)
-        Dim axl As System.Windows.Forms.HtmlDocument
-        axl = CType(sender, System.Windows.Forms.WebBrowser).Document
+        Dim doc As System.Windows.Forms.HtmlDocument
+        doc = CType(sender, System.Windows.Forms.WebBrowser).Document
 
         ' A page wider than 875 gets scroll bars at the current width; from 401 to 875 the form
         ' becomes page width + 6 (700 gives 706); 400 or less leaves the width unchanged.
-        If axl.Window.Size.Width + 25 > 900 Then
+        If doc.Window.Size.Width + 25 > 900 Then
             wbImport.ScrollBarsEnabled = True
-        ElseIf axl.Window.Size.Width > 400 Then
+        ElseIf doc.Window.Size.Width > 400 Then
             wbImport.ScrollBarsEnabled = False
-            Me.Width = axl.Window.Size.Width + 6
+            Me.Width = doc.Window.Size.Width + 6
         End If
 
 
-        If axl.Window.Size.Height + 25 > 600 Then
+        If doc.Window.Size.Height + 25 > 600 Then
             wbImport.ScrollBarsEnabled = True
             ' With the height over 575, the width margin grows to 23, so a 700 by 700 page gives a
             ' width of 723.
-            If axl.Window.Size.Width + 25 < 900 Then
-                Me.Width = axl.Window.Size.Width + 23
+            If doc.Window.Size.Width + 25 < 900 Then
+                Me.Width = doc.Window.Size.Width + 23
             End If
-        ElseIf axl.Window.Size.Height > 300 Then
+        ElseIf doc.Window.Size.Height > 300 Then
             wbImport.ScrollBarsEnabled = False
-            Me.Height = axl.Window.Size.Height + 25
+            Me.Height = doc.Window.Size.Height + 25
         End If
 
-        Dim hdnStatus As HtmlElement = axl.GetElementById("hdnStatus")
+        Dim hdnStatus As HtmlElement = doc.GetElementById("hdnStatus")
         If hdnStatus IsNot Nothing AndAlso hdnStatus.GetAttribute("Value") = "Success" Then
-            Dim hdnAction As HtmlElement = axl.GetElementById("hdnAction")
+            Dim hdnAction As HtmlElement = doc.GetElementById("hdnAction")
             If hdnAction IsNot Nothing AndAlso hdnAction.GetAttribute("Value") = "DontShow" Then
                 My.Settings.DisplaygsReview = False
                 My.Settings.Save()
@@ -85,12 +85,10 @@ Public Class webGSImport
     End Sub
 
 
-    Private Sub webGSAcctSel_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub webGSImport_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If wbImport.Document IsNot Nothing Then
-            Dim temp As HtmlDocument = DirectCast(wbImport.Document, HtmlDocument)
-
             'Save the don't show again setting
-            If temp.GetElementById("cbxDontShow") IsNot Nothing Then
+            If wbImport.Document.GetElementById("cbxDontShow") IsNot Nothing Then
                 ' Only the value "on" turns DisplaygsReview off.
                 If wbImport.Document.GetElementById("cbxDontShow").GetAttribute("Value") = "on" Then
                     My.Settings.DisplaygsReview = False
@@ -101,7 +99,7 @@ Public Class webGSImport
 
     End Sub
 
-    Private Sub wbRegistration_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub webGSImport_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Logger.log.Debug("Showing QB Access Error page.")
 
     End Sub

@@ -23,14 +23,14 @@ Public Class webQBError
     Public Sub SetURL(ByVal errorNbr As String, ByVal errorMsg As String)
         Logger.log.Debug("Enter:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
         Dim vURL As String
-        Dim vRegName As String
+        Dim vProductName As String
         Dim vFSPID As Int32
 
-        vFSPID = Int32.Parse(CStr(AppConfig.GFIConfig.FSPID))
-        vRegName = My.Application.Info.ProductName.Replace(" ", "")
+        vFSPID = Int32.Parse(AppConfig.GFIConfig.FSPID)
+        vProductName = My.Application.Info.ProductName.Replace(" ", "")
         ' Only errorMsg is URL-encoded, so errorNbr must already be safe to place in a query
         ' string.
-        vURL = AppConfig.GFIConfig.FI_CS_URL + vRegName + "/gsQBError.aspx?FSPID=" + vFSPID.ToString("0000") + "&ProductName=" + vRegName + "&ErrorCode=" + errorNbr + "&ErrorMsg=" + System.Web.HttpUtility.UrlEncode(errorMsg)
+        vURL = AppConfig.GFIConfig.FI_CS_URL + vProductName + "/gsQBError.aspx?FSPID=" + vFSPID.ToString("0000") + "&ProductName=" + vProductName + "&ErrorCode=" + errorNbr + "&ErrorMsg=" + System.Web.HttpUtility.UrlEncode(errorMsg)
         Me.wbReg.Navigate(vURL)
 
         Logger.log.Debug("Exit:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
@@ -69,7 +69,7 @@ Public Class webQBError
 
         Logger.log.Debug("Exit:" + System.Reflection.MethodBase.GetCurrentMethod().Name)
     End Sub
-    Private Sub wbRegistration_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub webQBError_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         Logger.log.Debug("Showing QB Access Error page.")
     End Sub
 
