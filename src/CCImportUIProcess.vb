@@ -372,9 +372,6 @@ Module CCImportUIProcess
             End If
 
             GAcctSoftProvider.BeginSession()
-            Dim tmp = _ClassList
-            Dim tmp2 = _AcctsList
-            Dim tmp3 = _CustomerList
             ' LoadPayeesCustomers reads QBVersion to choose the online payee list.
             QBVersion = qbrow.Version
 
@@ -422,9 +419,6 @@ Module CCImportUIProcess
                     Throw
                 End Try
 
-                Dim tmp = _ClassList
-                Dim tmp2 = _AcctsList
-                Dim tmp3 = _CustomerList
                 QBVersion = qbrow.Version
                 Application.DoEvents()
 
@@ -613,12 +607,12 @@ Module CCImportUIProcess
 
             ' QIFFormat holds the enum's digit as ubSave_Click writes it; "0", the default, is the
             ' machine's own date order.
-            Dim qiffiletype As BankAcctCommon.QIFDateFormat = Val(CurrentSettings.QIFFormat)
+            Dim qifDateFormat As BankAcctCommon.QIFDateFormat = Val(CurrentSettings.QIFFormat)
 
-            GImportProvider = New BankAccount.BankAccountTransactions(iQBAcctName, iFileName, CommonStructs.ImportType.TYPE_CC, qiffiletype, csvexcelfileformat, True)
+            GImportProvider = New BankAccount.BankAccountTransactions(iQBAcctName, iFileName, CommonStructs.ImportType.TYPE_CC, qifDateFormat, csvexcelfileformat, True)
 
             'load a transaction file
-            oImportTransactions = CType(GImportProvider.GetBankTran_TB(), CommonTables.BankTransactionsDataTable)
+            oImportTransactions = GImportProvider.GetBankTran_TB()
             ' An empty file stops here, before any conversion or fetch, with EmptyFileException
             ' for the caller to handle.
             If oImportTransactions.Rows.Count = 0 Then
@@ -716,12 +710,12 @@ Module CCImportUIProcess
     ''' Applies saved aliases and the default payee, accounts and class to the imported rows. Errors
     ''' are logged, not rethrown.
     ''' </summary>
-    Public Sub MatchSavedTransactions(ByRef oBankAcctList As CommonTables.BankTransactionsDataTable)
+    Public Sub MatchSavedTransactions(ByRef oImportTransactions As CommonTables.BankTransactionsDataTable)
 
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Try
-            If oBankAcctList IsNot Nothing Or oBankAcctList.Count > 0 Then
-                GDataMapper.MatchTransactions(oBankAcctList,
+            If oImportTransactions IsNot Nothing Or oImportTransactions.Count > 0 Then
+                GDataMapper.MatchTransactions(oImportTransactions,
                                                CurrentSettings.DefaultPayee,
                                                CurrentSettings.DefaultAccount,
                                                CurrentSettings.DefaultIncAccount,
@@ -1159,7 +1153,7 @@ Module CCImportUIProcess
         For Each tran As CommonTables.BankTransactionsRow In transactions
             Try
                 If Not String.IsNullOrEmpty(tran.Account) Then
-                    dv.RowFilter = "AccountNumber like '" + FilterSafeString(CType(tran.Account.Trim, String)) + "'"
+                    dv.RowFilter = "AccountNumber like '" + FilterSafeString(tran.Account.Trim) + "'"
                     If dv.Count > 0 Then
                         tran.Account = CType(dv.Item(0).Item("FullName"), String)
                     End If
@@ -1349,15 +1343,15 @@ Module CCImportUIProcess
     Public Function CreateGetStartedURL(subject As String) As Uri
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         'Sets URL to default value.  Parameters passed to the web page will specify the subject in version 14.
-        Dim aboutmessageurl As String
+        Dim getStartedUrl As String
         ' Unlike the help links, this has no handler, so a non-numeric FSPID or an invalid URL
         ' throws to the caller.
         Dim fspid As Integer = Integer.Parse(AppConfig.GFIConfig.FSPID)
         Dim productname As String = My.Application.Info.ProductName.Replace(" ", "")
 
-        aboutmessageurl = AppConfig.GFIConfig.FI_CS_URL & productname & "/GettingStarted.aspx" & "?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000")
+        getStartedUrl = AppConfig.GFIConfig.FI_CS_URL & productname & "/GettingStarted.aspx" & "?Subject=" & subject & "&FSPID=" & fspid.ToString("0000") & "&BusinessID=" & GRegConfig.BusinessID.ToString("0000")
 
-        Return New Uri(aboutmessageurl)
+        Return New Uri(getStartedUrl)
 
     End Function
 
@@ -1448,14 +1442,14 @@ Module CCImportUIProcess
 
         log.Debug("Enter:" & System.Reflection.MethodBase.GetCurrentMethod().Name)
         Dim tmpView As DataView = New DataView(iQBAcctTransactions)
-        Dim tmpString As String = ""
+        Dim matchFilter As String = ""
         Dim tmpFound As Boolean = False
         ' MatchRange is stored as a string, such as "21", and is converted to a number of days
         ' here and below.
         Dim tmpStartDate As Date = oBankTran.TranDate.AddDays(-CurrentSettings.MatchRange)
         Dim tmpEndDate As Date = oBankTran.TranDate.AddDays(CurrentSettings.MatchRange)
 
-        tmpString = "Amount = " & oBankTran.Amount.ToString(Globalization.CultureInfo.InvariantCulture)
+        matchFilter = "Amount = " & oBankTran.Amount.ToString(Globalization.CultureInfo.InvariantCulture)
         If CurrentSettings.MatchRefNo Then
             If Not String.IsNullOrEmpty(oBankTran.RefNo) Then
                 Dim tmpRefNo As String
@@ -1469,7 +1463,7 @@ Module CCImportUIProcess
                 ' An accounting row with no usable reference still matches: NULL, empty, "0",
                 ' "DEBIT" or "CREDIT". Otherwise the row's RefNo must equal either the shortened
                 ' reference or the full trimmed one.
-                tmpString = tmpString & " AND (Refno IS NULL OR Refno like '' OR RefNo like '0' OR RefNo like 'DEBIT' or RefNo like 'CREDIT' or RefNo like '" + FilterSafeString(tmpRefNo) + "' or RefNo like '" & FilterSafeString(oBankTran.RefNo.Trim) & "')"
+                matchFilter = matchFilter & " AND (Refno IS NULL OR Refno like '' OR RefNo like '0' OR RefNo like 'DEBIT' or RefNo like 'CREDIT' or RefNo like '" + FilterSafeString(tmpRefNo) + "' or RefNo like '" & FilterSafeString(oBankTran.RefNo.Trim) & "')"
             End If
         End If
 
@@ -1478,19 +1472,19 @@ Module CCImportUIProcess
             ' of "Travel".
             If oBankTran.Account.Contains(":") Then
                 Dim tmpWords() As String = oBankTran.Account.Trim.Split(New Char() {":"c})
-                tmpString = tmpString & " AND (Account like '" + FilterSafeString(tmpWords(tmpWords.Length - 1).ToString) + "')"
+                matchFilter = matchFilter & " AND (Account like '" + FilterSafeString(tmpWords(tmpWords.Length - 1)) + "')"
             Else
-                tmpString = tmpString & " AND (Account like '" + FilterSafeString(oBankTran.Account.Trim) + "')"
+                matchFilter = matchFilter & " AND (Account like '" + FilterSafeString(oBankTran.Account.Trim) + "')"
             End If
 
         End If
         If CurrentSettings.MatchMemo Then
-            tmpString = tmpString & " AND (Memo like '" + FilterSafeString(oBankTran.Memo.Trim) + "')"
+            matchFilter = matchFilter & " AND (Memo like '" + FilterSafeString(oBankTran.Memo.Trim) + "')"
         End If
 
         ' Payee is compared only for negative amounts. Credits match without it.
         If CurrentSettings.MatchPayee And CType(oBankTran.Amount, Double) < 0 Then
-            tmpString = tmpString & " AND (Payee like '" + FilterSafeString(oBankTran.Payee.Trim) + "')"
+            matchFilter = matchFilter & " AND (Payee like '" + FilterSafeString(oBankTran.Payee.Trim) + "')"
         End If
         ' MatchRange is the day window. "-1" turns date matching off and "0" requires the exact
         ' same date. Any other value accepts dates from TranDate minus MatchRange up to, but not
@@ -1500,12 +1494,12 @@ Module CCImportUIProcess
             ' no date matching
         ElseIf (CType(CurrentSettings.MatchRange, Double)) = 0.0 Then
             'exact same date
-            tmpString = tmpString & " AND (TranDate = '" + CType(oBankTran.TranDate, String) + "')"
+            matchFilter = matchFilter & " AND (TranDate = '" + CType(oBankTran.TranDate, String) + "')"
         Else
-            tmpString = tmpString & " AND (TranDate >= '" + tmpStartDate.ToShortDateString + "' AND TranDate < '" + tmpEndDate.ToShortDateString + "')"
+            matchFilter = matchFilter & " AND (TranDate >= '" + tmpStartDate.ToShortDateString + "' AND TranDate < '" + tmpEndDate.ToShortDateString + "')"
         End If
 
-        tmpView.RowFilter = tmpString
+        tmpView.RowFilter = matchFilter
         ' One hit gives Matched. Several hits give Multi-Matched and take the first row's TxnID.
         ' No hit gives Unmatched. A row already marked "Imported" is never changed and returns
         ' False.
@@ -1574,7 +1568,7 @@ Module CCImportUIProcess
                         displayName,
                         CType(row("FullName"), String),
                         datatype,
-                        CType(Sublevel, String),
+                        Sublevel,
                         sortorder,
                         tmpid,
                         "",
