@@ -3,7 +3,7 @@ Imports System.Threading
 Imports BankAccount
 Imports EVRETIX_Frameworks.CommonClasses.CommonTables
 
-''' <summary>Statement files read as the review step reads them: CCImportUIProcess.InitializeBankAcctImport (issue 5).</summary>
+''' <summary>Statement files read as the review step reads them: CCImportUIProcess.InitializeBankAcctImport.</summary>
 Public Class BankFileTests
 
     ''' <summary>Reads a file of tests/data into the Visa Card review with QIF date setting qif (a digit, as Preferences saves it).</summary>

@@ -3,7 +3,7 @@ Imports EVRETIX_Frameworks.CommonClasses
 Imports EVRETIX_Frameworks.CommonClasses.CommonFucntions.CommonFunctions
 Imports RegCommon.wsEVRETIX
 
-''' <summary>The Frameworks library's rules as the program uses them (issue 3).</summary>
+''' <summary>The Frameworks library's rules as the program uses them.</summary>
 Public Class FrameworksTests
 
     ''' <summary>Aliases added by the program apply on review (all memo pieces, later alias wins), then the defaults by sign; imported rows are left alone; the aliases are kept.</summary>

@@ -1,6 +1,6 @@
 Imports EVRETIX_Frameworks.CommonClasses.CommonTables
 
-''' <summary>QuickBooks Desktop through the provider the program's start takes from AcctSoftFactory (issue 6).</summary>
+''' <summary>QuickBooks Desktop through the provider the program's start takes from AcctSoftFactory.</summary>
 Public Class QuickBooksTests
 
     Private Shared Function Txns(account As String, Optional from As Date = #1/1/2024#, Optional [to] As Date = #1/31/2024#) As BankTransactionsDataTable

@@ -31,7 +31,7 @@ Public Class SettingsTests
         dm.SaveDataMapFile()
     End Sub
 
-    ' Job 3; issue 9: the second configuration used first has settings row 0, found by its ConfigID.
+    ' The second configuration used first has settings row 0, found by its ConfigID.
     <Fact>
     Public Sub SecondConfigurationUsedFirstAsksItsCompanyAndGetsItsOwnSettings()
         TestEnv.Fresh()
@@ -89,7 +89,7 @@ Public Class SettingsTests
         Assert.False(File.Exists(Path.Combine(TestEnv.Folder, Configuration.ImportSettingsFile)))
     End Sub
 
-    ' Job 12: every setting saved survives a reopen and a restart, and the date order reads the file.
+    ' Every setting saved survives a reopen and a restart, and the date order reads the file.
     <Fact>
     Public Sub PreferencesSurviveReopenAndRestartAndSetTheDateOrder()
         TestEnv.Fresh()
@@ -143,7 +143,7 @@ Public Class SettingsTests
         Assert.Equal(New Date(2024, 4, 3), firstDate)
     End Sub
 
-    ' Job 13: a vendor added in QuickBooks meanwhile shows in the payee list after Reload QuickBooks Data.
+    ' A vendor added in QuickBooks meanwhile shows in the payee list after Reload QuickBooks Data.
     <Fact>
     Public Sub ReloadBringsAVendorAddedInQuickBooks()
         TestEnv.Fresh()
@@ -164,7 +164,7 @@ Public Class SettingsTests
         Assert.True(after)
     End Sub
 
-    ' Job 14: the log shows the last 30 days, a wider filter shows more, and the export writes them.
+    ' The log shows the last 30 days, a wider filter shows more, and the export writes them.
     <Fact>
     Public Sub AuditLogFiltersByDateAndExportsCsv()
         TestEnv.Fresh()
@@ -193,7 +193,7 @@ Public Class SettingsTests
         Assert.Contains(lines, Function(l) l.EndsWith("""T2"",""Add Check"",""Shell Oil:Automobile:Fuel:$5.00"""))
     End Sub
 
-    ' Job 15: the import list exported to a workbook reads back with its rows.
+    ' The import list exported to a workbook reads back with its rows.
     <Fact>
     Public Sub ImportListExportsToAWorkbook()
         TestEnv.Fresh()
@@ -215,7 +215,7 @@ Public Class SettingsTests
         End Using
     End Sub
 
-    ' Job 16: a key is refused (licensing service refuses or is unreachable); the demo goes on.
+    ' A key is refused (licensing service refuses or is unreachable); the demo goes on.
     <Fact>
     Public Sub RegistrationInfoRefusesAKeyAndContinuesTheDemo()
         TestEnv.Fresh()
@@ -239,7 +239,7 @@ Public Class SettingsTests
         Assert.Contains("You have 30 days left.", TestEnv.Messages(1))
     End Sub
 
-    ' Job 20: Exit ends the program and closes the QuickBooks session.
+    ' Exit ends the program and closes the QuickBooks session.
     <Fact>
     Public Sub ExitClosesQuickBooksAndEndsTheProgram()
         TestEnv.Fresh()

@@ -17,7 +17,7 @@ Public Class StartTests
         Assert.Equal(1, Configuration.ReadImportSettings(TestEnv.Folder)(0).ConfigID)
     End Sub
 
-    ' Job 4 on screen: the Browse button and the CSV/Excel format list lie inside their panels.
+    ' On screen: the Browse button and the CSV/Excel format list lie inside their panels.
     <Fact>
     Public Sub FileBrowseAndFormatListLieInsideTheirPanels()
         TestEnv.Fresh()
