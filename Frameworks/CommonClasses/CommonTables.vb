@@ -11,7 +11,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property ID As String
                 Get
-                    Return G("ID")
+                    Return ColumnValue("ID")
                 End Get
                 Set(v As String)
                     Me("ID") = v
@@ -19,7 +19,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property DisplayName As String
                 Get
-                    Return G("DisplayName")
+                    Return ColumnValue("DisplayName")
                 End Get
                 Set(v As String)
                     Me("DisplayName") = v
@@ -27,7 +27,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property SubLevel As Integer
                 Get
-                    Return G("SubLevel")
+                    Return ColumnValue("SubLevel")
                 End Get
                 Set(v As Integer)
                     Me("SubLevel") = v
@@ -35,7 +35,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property SortOrder As Integer
                 Get
-                    Return G("SortOrder")
+                    Return ColumnValue("SortOrder")
                 End Get
                 Set(v As Integer)
                     Me("SortOrder") = v
@@ -43,7 +43,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property FullName As String
                 Get
-                    Return G("FullName")
+                    Return ColumnValue("FullName")
                 End Get
                 Set(v As String)
                     Me("FullName") = v
@@ -51,7 +51,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Name As String
                 Get
-                    Return G("Name")
+                    Return ColumnValue("Name")
                 End Get
                 Set(v As String)
                     Me("Name") = v
@@ -79,7 +79,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property TranDate As Date
                 Get
-                    Return G("TranDate")
+                    Return ColumnValue("TranDate")
                 End Get
                 Set(v As Date)
                     Me("TranDate") = v
@@ -87,7 +87,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Amount As Decimal
                 Get
-                    Return G("Amount")
+                    Return ColumnValue("Amount")
                 End Get
                 Set(v As Decimal)
                     Me("Amount") = v
@@ -95,7 +95,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Payee As String
                 Get
-                    Return G("Payee")
+                    Return ColumnValue("Payee")
                 End Get
                 Set(v As String)
                     Me("Payee") = v
@@ -103,7 +103,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Account As String
                 Get
-                    Return G("Account")
+                    Return ColumnValue("Account")
                 End Get
                 Set(v As String)
                     Me("Account") = v
@@ -111,7 +111,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Memo As String
                 Get
-                    Return G("Memo")
+                    Return ColumnValue("Memo")
                 End Get
                 Set(v As String)
                     Me("Memo") = v
@@ -119,7 +119,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property RefNo As String
                 Get
-                    Return G("RefNo")
+                    Return ColumnValue("RefNo")
                 End Get
                 Set(v As String)
                     Me("RefNo") = v
@@ -127,7 +127,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property TranType As String
                 Get
-                    Return G("TranType")
+                    Return ColumnValue("TranType")
                 End Get
                 Set(v As String)
                     Me("TranType") = v
@@ -135,7 +135,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Status As String
                 Get
-                    Return G("Status")
+                    Return ColumnValue("Status")
                 End Get
                 Set(v As String)
                     Me("Status") = v
@@ -143,7 +143,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Message As String
                 Get
-                    Return G("Message")
+                    Return ColumnValue("Message")
                 End Get
                 Set(v As String)
                     Me("Message") = v
@@ -151,7 +151,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property TxnID As String
                 Get
-                    Return G("TxnID")
+                    Return ColumnValue("TxnID")
                 End Get
                 Set(v As String)
                     Me("TxnID") = v
@@ -159,7 +159,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AcctSoftID As String
                 Get
-                    Return G("AcctSoftID")
+                    Return ColumnValue("AcctSoftID")
                 End Get
                 Set(v As String)
                     Me("AcctSoftID") = v
@@ -167,7 +167,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AcctSoftMatchID As String
                 Get
-                    Return G("AcctSoftMatchID")
+                    Return ColumnValue("AcctSoftMatchID")
                 End Get
                 Set(v As String)
                     Me("AcctSoftMatchID") = v
@@ -175,7 +175,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property EditSequence As String
                 Get
-                    Return G("EditSequence")
+                    Return ColumnValue("EditSequence")
                 End Get
                 Set(v As String)
                     Me("EditSequence") = v
@@ -183,7 +183,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ClearStatus As String
                 Get
-                    Return G("ClearStatus")
+                    Return ColumnValue("ClearStatus")
                 End Get
                 Set(v As String)
                     Me("ClearStatus") = v
@@ -191,7 +191,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property TranClass As String
                 Get
-                    Return G("TranClass")
+                    Return ColumnValue("TranClass")
                 End Get
                 Set(v As String)
                     Me("TranClass") = v
@@ -199,7 +199,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Location As String
                 Get
-                    Return G("Location")
+                    Return ColumnValue("Location")
                 End Get
                 Set(v As String)
                     Me("Location") = v
@@ -207,7 +207,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ItemRef As String
                 Get
-                    Return G("ItemRef")
+                    Return ColumnValue("ItemRef")
                 End Get
                 Set(v As String)
                     Me("ItemRef") = v
@@ -215,7 +215,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property CustomerJob As String
                 Get
-                    Return G("CustomerJob")
+                    Return ColumnValue("CustomerJob")
                 End Get
                 Set(v As String)
                     Me("CustomerJob") = v
@@ -223,7 +223,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Billable As Boolean
                 Get
-                    Return G("Billable")
+                    Return ColumnValue("Billable")
                 End Get
                 Set(v As Boolean)
                     Me("Billable") = v
@@ -231,7 +231,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property TranItems As String
                 Get
-                    Return G("TranItems")
+                    Return ColumnValue("TranItems")
                 End Get
                 Set(v As String)
                     Me("TranItems") = v
@@ -239,7 +239,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property BankAcct As String
                 Get
-                    Return G("BankAcct")
+                    Return ColumnValue("BankAcct")
                 End Get
                 Set(v As String)
                     Me("BankAcct") = v
@@ -247,7 +247,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AutoApply As Boolean
                 Get
-                    Return G("AutoApply")
+                    Return ColumnValue("AutoApply")
                 End Get
                 Set(v As Boolean)
                     Me("AutoApply") = v
@@ -255,7 +255,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ToBePrinted As Boolean
                 Get
-                    Return G("ToBePrinted")
+                    Return ColumnValue("ToBePrinted")
                 End Get
                 Set(v As Boolean)
                     Me("ToBePrinted") = v
@@ -283,7 +283,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property AcctType As String
                 Get
-                    Return G("AcctType")
+                    Return ColumnValue("AcctType")
                 End Get
                 Set(v As String)
                     Me("AcctType") = v
@@ -291,7 +291,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AccountNumber As String
                 Get
-                    Return G("AccountNumber")
+                    Return ColumnValue("AccountNumber")
                 End Get
                 Set(v As String)
                     Me("AccountNumber") = v
@@ -319,7 +319,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property AccountNumber As String
                 Get
-                    Return G("AccountNumber")
+                    Return ColumnValue("AccountNumber")
                 End Get
                 Set(v As String)
                     Me("AccountNumber") = v
@@ -327,7 +327,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property PrefillAccount As String
                 Get
-                    Return G("PrefillAccount")
+                    Return ColumnValue("PrefillAccount")
                 End Get
                 Set(v As String)
                     Me("PrefillAccount") = v
@@ -355,7 +355,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property AccountNumber As String
                 Get
-                    Return G("AccountNumber")
+                    Return ColumnValue("AccountNumber")
                 End Get
                 Set(v As String)
                     Me("AccountNumber") = v
@@ -443,7 +443,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property TxnID As String
                 Get
-                    Return G("TxnID")
+                    Return ColumnValue("TxnID")
                 End Get
                 Set(v As String)
                     Me("TxnID") = v
@@ -451,7 +451,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Vendor As String
                 Get
-                    Return G("Vendor")
+                    Return ColumnValue("Vendor")
                 End Get
                 Set(v As String)
                     Me("Vendor") = v
@@ -459,7 +459,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property RefNo As String
                 Get
-                    Return G("RefNo")
+                    Return ColumnValue("RefNo")
                 End Get
                 Set(v As String)
                     Me("RefNo") = v
@@ -467,7 +467,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property BillDate As Date
                 Get
-                    Return G("BillDate")
+                    Return ColumnValue("BillDate")
                 End Get
                 Set(v As Date)
                     Me("BillDate") = v
@@ -475,7 +475,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property OpenAmount As Decimal
                 Get
-                    Return G("OpenAmount")
+                    Return ColumnValue("OpenAmount")
                 End Get
                 Set(v As Decimal)
                     Me("OpenAmount") = v
@@ -483,7 +483,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Memo As String
                 Get
-                    Return G("Memo")
+                    Return ColumnValue("Memo")
                 End Get
                 Set(v As String)
                     Me("Memo") = v
@@ -491,7 +491,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property EditSequence As String
                 Get
-                    Return G("EditSequence")
+                    Return ColumnValue("EditSequence")
                 End Get
                 Set(v As String)
                     Me("EditSequence") = v
@@ -522,7 +522,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property DataType As String
                 Get
-                    Return G("DataType")
+                    Return ColumnValue("DataType")
                 End Get
                 Set(v As String)
                     Me("DataType") = v
@@ -530,7 +530,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AcctType As String
                 Get
-                    Return G("AcctType")
+                    Return ColumnValue("AcctType")
                 End Get
                 Set(v As String)
                     Me("AcctType") = v
@@ -538,7 +538,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AccountNumber As String
                 Get
-                    Return G("AccountNumber")
+                    Return ColumnValue("AccountNumber")
                 End Get
                 Set(v As String)
                     Me("AccountNumber") = v
@@ -546,7 +546,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Description As String
                 Get
-                    Return G("Description")
+                    Return ColumnValue("Description")
                 End Get
                 Set(v As String)
                     Me("Description") = v
@@ -554,7 +554,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Extra As String
                 Get
-                    Return G("Extra")
+                    Return ColumnValue("Extra")
                 End Get
                 Set(v As String)
                     Me("Extra") = v
@@ -582,7 +582,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property ConfigID As Integer
                 Get
-                    Return G("ConfigID")
+                    Return ColumnValue("ConfigID")
                 End Get
                 Set(v As Integer)
                     Me("ConfigID") = v
@@ -590,7 +590,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property QIFFormat As String
                 Get
-                    Return G("QIFFormat")
+                    Return ColumnValue("QIFFormat")
                 End Get
                 Set(v As String)
                     Me("QIFFormat") = v
@@ -598,7 +598,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property MatchRange As String
                 Get
-                    Return G("MatchRange")
+                    Return ColumnValue("MatchRange")
                 End Get
                 Set(v As String)
                     Me("MatchRange") = v
@@ -606,7 +606,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property CleaingStatus As String
                 Get
-                    Return G("CleaingStatus")
+                    Return ColumnValue("CleaingStatus")
                 End Get
                 Set(v As String)
                     Me("CleaingStatus") = v
@@ -614,7 +614,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property QBPrevDays As String
                 Get
-                    Return G("QBPrevDays")
+                    Return ColumnValue("QBPrevDays")
                 End Get
                 Set(v As String)
                     Me("QBPrevDays") = v
@@ -622,7 +622,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ShowAcctNbr As Boolean
                 Get
-                    Return G("ShowAcctNbr")
+                    Return ColumnValue("ShowAcctNbr")
                 End Get
                 Set(v As Boolean)
                     Me("ShowAcctNbr") = v
@@ -630,7 +630,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ShowClasses As Boolean
                 Get
-                    Return G("ShowClasses")
+                    Return ColumnValue("ShowClasses")
                 End Get
                 Set(v As Boolean)
                     Me("ShowClasses") = v
@@ -638,7 +638,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ShowCustomers As Boolean
                 Get
-                    Return G("ShowCustomers")
+                    Return ColumnValue("ShowCustomers")
                 End Get
                 Set(v As Boolean)
                     Me("ShowCustomers") = v
@@ -646,7 +646,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ShowLocation As String
                 Get
-                    Return G("ShowLocation")
+                    Return ColumnValue("ShowLocation")
                 End Get
                 Set(v As String)
                     Me("ShowLocation") = v
@@ -654,7 +654,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ShowItems As String
                 Get
-                    Return G("ShowItems")
+                    Return ColumnValue("ShowItems")
                 End Get
                 Set(v As String)
                     Me("ShowItems") = v
@@ -662,7 +662,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property AutoApplyPayment As Boolean
                 Get
-                    Return G("AutoApplyPayment")
+                    Return ColumnValue("AutoApplyPayment")
                 End Get
                 Set(v As Boolean)
                     Me("AutoApplyPayment") = v
@@ -670,7 +670,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property MatchRefNo As Boolean
                 Get
-                    Return G("MatchRefNo")
+                    Return ColumnValue("MatchRefNo")
                 End Get
                 Set(v As Boolean)
                     Me("MatchRefNo") = v
@@ -678,7 +678,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property MatchAccount As Boolean
                 Get
-                    Return G("MatchAccount")
+                    Return ColumnValue("MatchAccount")
                 End Get
                 Set(v As Boolean)
                     Me("MatchAccount") = v
@@ -686,7 +686,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property MatchMemo As Boolean
                 Get
-                    Return G("MatchMemo")
+                    Return ColumnValue("MatchMemo")
                 End Get
                 Set(v As Boolean)
                     Me("MatchMemo") = v
@@ -694,7 +694,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property MatchPayee As Boolean
                 Get
-                    Return G("MatchPayee")
+                    Return ColumnValue("MatchPayee")
                 End Get
                 Set(v As Boolean)
                     Me("MatchPayee") = v
@@ -702,7 +702,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property ClearMatched As Boolean
                 Get
-                    Return G("ClearMatched")
+                    Return ColumnValue("ClearMatched")
                 End Get
                 Set(v As Boolean)
                     Me("ClearMatched") = v
@@ -710,7 +710,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property UseVAT As Boolean
                 Get
-                    Return G("UseVAT")
+                    Return ColumnValue("UseVAT")
                 End Get
                 Set(v As Boolean)
                     Me("UseVAT") = v
@@ -718,7 +718,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property DefaultPayee As String
                 Get
-                    Return G("DefaultPayee")
+                    Return ColumnValue("DefaultPayee")
                 End Get
                 Set(v As String)
                     Me("DefaultPayee") = v
@@ -726,7 +726,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property DefaultAccount As String
                 Get
-                    Return G("DefaultAccount")
+                    Return ColumnValue("DefaultAccount")
                 End Get
                 Set(v As String)
                     Me("DefaultAccount") = v
@@ -734,7 +734,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property DefaultIncAccount As String
                 Get
-                    Return G("DefaultIncAccount")
+                    Return ColumnValue("DefaultIncAccount")
                 End Get
                 Set(v As String)
                     Me("DefaultIncAccount") = v
@@ -742,7 +742,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property DefaultClass As String
                 Get
-                    Return G("DefaultClass")
+                    Return ColumnValue("DefaultClass")
                 End Get
                 Set(v As String)
                     Me("DefaultClass") = v
@@ -770,7 +770,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Sub
             Public Property ConfigID As Integer
                 Get
-                    Return G("ConfigID")
+                    Return ColumnValue("ConfigID")
                 End Get
                 Set(v As Integer)
                     Me("ConfigID") = v
@@ -778,7 +778,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property CompanyName As String
                 Get
-                    Return G("CompanyName")
+                    Return ColumnValue("CompanyName")
                 End Get
                 Set(v As String)
                     Me("CompanyName") = v
@@ -786,7 +786,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Description As String
                 Get
-                    Return G("Description")
+                    Return ColumnValue("Description")
                 End Get
                 Set(v As String)
                     Me("Description") = v
@@ -794,7 +794,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property FullFileName As String
                 Get
-                    Return G("FullFileName")
+                    Return ColumnValue("FullFileName")
                 End Get
                 Set(v As String)
                     Me("FullFileName") = v
@@ -802,7 +802,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Version As String
                 Get
-                    Return G("Version")
+                    Return ColumnValue("Version")
                 End Get
                 Set(v As String)
                     Me("Version") = v
@@ -810,7 +810,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Year As String
                 Get
-                    Return G("Year")
+                    Return ColumnValue("Year")
                 End Get
                 Set(v As String)
                     Me("Year") = v
@@ -818,7 +818,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             End Property
             Public Property Country As String
                 Get
-                    Return G("Country")
+                    Return ColumnValue("Country")
                 End Get
                 Set(v As String)
                     Me("Country") = v

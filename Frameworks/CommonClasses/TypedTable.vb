@@ -64,7 +64,7 @@ Namespace EVRETIX_Frameworks.CommonClasses
             MyBase.New(b)
         End Sub
 
-        Protected Function G(c As String) As Object
+        Protected Function ColumnValue(c As String) As Object
             Dim v = Me(c)
             If Not IsDBNull(v) Then Return v
             Return If(Table.Columns(c).DataType Is GetType(String), "", Nothing)

@@ -25,7 +25,7 @@ Namespace EVRETIX.DataMap
             End Sub
             Public Property GroupID As Integer
                 Get
-                    Return G("GroupID")
+                    Return ColumnValue("GroupID")
                 End Get
                 Set(v As Integer)
                     Me("GroupID") = v
@@ -33,7 +33,7 @@ Namespace EVRETIX.DataMap
             End Property
             Public Property FileName As String
                 Get
-                    Return G("FileName")
+                    Return ColumnValue("FileName")
                 End Get
                 Set(v As String)
                     Me("FileName") = v
@@ -41,7 +41,7 @@ Namespace EVRETIX.DataMap
             End Property
             Public Property DisplayName As String
                 Get
-                    Return G("DisplayName")
+                    Return ColumnValue("DisplayName")
                 End Get
                 Set(v As String)
                     Me("DisplayName") = v
@@ -49,7 +49,7 @@ Namespace EVRETIX.DataMap
             End Property
             Public Property Description As String
                 Get
-                    Return G("Description")
+                    Return ColumnValue("Description")
                 End Get
                 Set(v As String)
                     Me("Description") = v
@@ -57,7 +57,7 @@ Namespace EVRETIX.DataMap
             End Property
             Public Property Active As Boolean
                 Get
-                    Return G("Active")
+                    Return ColumnValue("Active")
                 End Get
                 Set(v As Boolean)
                     Me("Active") = v

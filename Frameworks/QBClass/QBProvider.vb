@@ -100,7 +100,7 @@ Namespace QBClass
             Return If(s = "", 0D, Decimal.Parse(s, Inv))
         End Function
 
-        Private Shared Function Day(s As String) As Object
+        Private Shared Function DateOrNull(s As String) As Object
             Return If(s = "", CObj(DBNull.Value), Date.ParseExact(s, "yyyy-MM-dd", Inv))
         End Function
 #End Region
@@ -193,7 +193,7 @@ Namespace QBClass
                     If(String.IsNullOrEmpty(apAccount), "", "<AccountFilter>" & Tag("FullName", apAccount) & "</AccountFilter>") &
                     "<PaidStatus>NotPaidOnly</PaidStatus>"
             For Each e As XmlNode In Query("Bill", f)
-                t.Rows.Add(Txt(e, "TxnID"), Txt(e, "VendorRef/FullName"), Txt(e, "RefNumber"), Day(Txt(e, "TxnDate")), Day(Txt(e, "DueDate")),
+                t.Rows.Add(Txt(e, "TxnID"), Txt(e, "VendorRef/FullName"), Txt(e, "RefNumber"), DateOrNull(Txt(e, "TxnDate")), DateOrNull(Txt(e, "DueDate")),
                            Dec(Txt(e, "AmountDue")), Dec(Txt(e, "OpenAmount")), Txt(e, "Memo"), Txt(e, "EditSequence"))
             Next
             Return t
@@ -256,7 +256,7 @@ Namespace QBClass
                     r.TxnID = Txt(e, "TxnID")
                     r.AcctSoftID = r.TxnID
                     r.EditSequence = Txt(e, "EditSequence")
-                    r.TranDate = Day(Txt(e, "TxnDate"))
+                    r.TranDate = DateOrNull(Txt(e, "TxnDate"))
                     r.Amount = If(kind = "CreditCardCredit", 1, -1) * Dec(Txt(e, "Amount"))
                     r.TranType = If(pay, "Bill Payment", If(r.Amount < 0, "Charge", "Credit"))
                     r.Payee = Txt(e, "PayeeEntityRef/FullName")

@@ -81,10 +81,10 @@ Namespace QuickBooksOnline
 
         ''' <summary>Sends the user to the authorization page with a loopback redirect and exchanges the code it brings back.</summary>
         Private Sub SignIn()
-            Dim free As New Sockets.TcpListener(IPAddress.Loopback, 0)
-            free.Start()
-            Dim redirect = "http://127.0.0.1:" & CType(free.LocalEndpoint, IPEndPoint).Port & "/"
-            free.Stop()
+            Dim portProbe As New Sockets.TcpListener(IPAddress.Loopback, 0)
+            portProbe.Start()
+            Dim redirect = "http://127.0.0.1:" & CType(portProbe.LocalEndpoint, IPEndPoint).Port & "/"
+            portProbe.Stop()
             Dim state = Guid.NewGuid.ToString("N")
             Dim url = If(String.IsNullOrEmpty(ProvideOAuthSite), Discovery("authorization_endpoint"), Host(ProvideOAuthSite)) &
                       "?client_id=" & Esc(ProvidedClientId) & "&response_type=code&scope=com.intuit.quickbooks.accounting&redirect_uri=" & Esc(redirect) & "&state=" & state
@@ -163,11 +163,11 @@ Namespace QuickBooksOnline
         End Function
 
         ''' <summary>A quoted query value.</summary>
-        Private Shared Function Q(s As String) As String
+        Private Shared Function Quoted(s As String) As String
             Return "'" & s.Replace("\", "\\").Replace("'", "\'") & "'"
         End Function
 
-        Private Shared Function S(e As JToken, path As String) As String
+        Private Shared Function Txt(e As JToken, path As String) As String
             Dim v = e?.SelectToken(path)
             Return If(v Is Nothing, "", v.ToString)
         End Function
@@ -184,12 +184,12 @@ Namespace QuickBooksOnline
         End Function
 
         Private Shared Function FullOf(e As JObject) As String
-            Dim f = S(e, "FullyQualifiedName")
-            Return If(f <> "", f, If(S(e, "DisplayName") <> "", S(e, "DisplayName"), S(e, "Name")))
+            Dim f = Txt(e, "FullyQualifiedName")
+            Return If(f <> "", f, If(Txt(e, "DisplayName") <> "", Txt(e, "DisplayName"), Txt(e, "Name")))
         End Function
 
         Private Function Find(entity As String, fullName As String) As JObject
-            Return Query(entity, If(entity = "Vendor" OrElse entity = "Employee", "DisplayName", "FullyQualifiedName") & " = " & Q(fullName)).FirstOrDefault
+            Return Query(entity, If(entity = "Vendor" OrElse entity = "Employee", "DisplayName", "FullyQualifiedName") & " = " & Quoted(fullName)).FirstOrDefault
         End Function
 
         ''' <summary>The reference {value, name} to a list entry by full name; Nothing for "".</summary>
@@ -217,7 +217,7 @@ Namespace QuickBooksOnline
             Return If(String.IsNullOrEmpty(s), 0D, Decimal.Parse(s, Inv))
         End Function
 
-        Private Shared Function Day(s As String) As Object
+        Private Shared Function DateOrNull(s As String) As Object
             Return If(s = "", CObj(DBNull.Value), Date.ParseExact(s, "yyyy-MM-dd", Inv))
         End Function
 #End Region
@@ -227,7 +227,7 @@ Namespace QuickBooksOnline
         Private Function Fill(Of T As DataTable)(tbl As T, entity As String, Optional where As String = "", Optional extra As Action(Of DataRow, JObject) = Nothing) As T
             For Each e In Query(entity, where).OrderBy(Function(x) FullOf(x), StringComparer.OrdinalIgnoreCase)
                 Dim r = tbl.NewRow(), full = FullOf(e), lvl = full.Count(Function(c) c = ":"c)
-                r("ID") = S(e, "Id")
+                r("ID") = Txt(e, "Id")
                 r("Name") = full.Split(":"c).Last
                 r("FullName") = full
                 r("SubLevel") = lvl
@@ -241,8 +241,8 @@ Namespace QuickBooksOnline
         Private Function Accounts(where As String) As AccountsDataTable
             Return Fill(New AccountsDataTable, "Account", where,
                         Sub(r, e)
-                            r("AcctType") = S(e, "AccountType")
-                            r("AccountNumber") = S(e, "AcctNum")
+                            r("AcctType") = Txt(e, "AccountType")
+                            r("AccountNumber") = Txt(e, "AcctNum")
                         End Sub)
         End Function
 
@@ -257,26 +257,26 @@ Namespace QuickBooksOnline
         Public Overrides Function GetVendors() As VendorsDataTable
             Return Fill(New VendorsDataTable, "Vendor", "",
                         Sub(r, e)
-                            r("AccountNumber") = S(e, "AcctNum")
-                            r("Company") = S(e, "CompanyName")
-                            r("Phone") = S(e, "PrimaryPhone.FreeFormNumber")
-                            r("Email") = S(e, "PrimaryEmailAddr.Address")
+                            r("AccountNumber") = Txt(e, "AcctNum")
+                            r("Company") = Txt(e, "CompanyName")
+                            r("Phone") = Txt(e, "PrimaryPhone.FreeFormNumber")
+                            r("Email") = Txt(e, "PrimaryEmailAddr.Address")
                         End Sub)
         End Function
 
         Public Overrides Function GetCustomerJobs(includeJobs As Boolean) As CustomersDataTable
             Return Fill(New CustomersDataTable, "Customer", If(includeJobs, "", "Job = false"),
                         Sub(r, e)
-                            r("AccountNumber") = S(e, "AcctNum")
-                            r("Company") = S(e, "CompanyName")
-                            r("Phone") = S(e, "PrimaryPhone.FreeFormNumber")
-                            r("Email") = S(e, "PrimaryEmailAddr.Address")
-                            r("BillAddr1") = S(e, "BillAddr.Line1")
-                            r("BillAddr2") = S(e, "BillAddr.Line2")
-                            r("BillCity") = S(e, "BillAddr.City")
-                            r("BillState") = S(e, "BillAddr.CountrySubDivisionCode")
-                            r("BillPostalCode") = S(e, "BillAddr.PostalCode")
-                            r("Country") = S(e, "BillAddr.Country")
+                            r("AccountNumber") = Txt(e, "AcctNum")
+                            r("Company") = Txt(e, "CompanyName")
+                            r("Phone") = Txt(e, "PrimaryPhone.FreeFormNumber")
+                            r("Email") = Txt(e, "PrimaryEmailAddr.Address")
+                            r("BillAddr1") = Txt(e, "BillAddr.Line1")
+                            r("BillAddr2") = Txt(e, "BillAddr.Line2")
+                            r("BillCity") = Txt(e, "BillAddr.City")
+                            r("BillState") = Txt(e, "BillAddr.CountrySubDivisionCode")
+                            r("BillPostalCode") = Txt(e, "BillAddr.PostalCode")
+                            r("Country") = Txt(e, "BillAddr.Country")
                         End Sub)
         End Function
 
@@ -317,23 +317,23 @@ Namespace QuickBooksOnline
         Public Overrides Function GetBills(vendor As String, apAccount As String) As BillsDataTable
             Dim t As New BillsDataTable
             Dim w = "Balance > '0'"
-            If Not String.IsNullOrEmpty(vendor) Then w &= " and VendorRef = " & Q(Ref("Vendor", vendor)("value"))
-            If Not String.IsNullOrEmpty(apAccount) Then w &= " and APAccountRef = " & Q(Ref("Account", apAccount)("value"))
+            If Not String.IsNullOrEmpty(vendor) Then w &= " and VendorRef = " & Quoted(Ref("Vendor", vendor)("value"))
+            If Not String.IsNullOrEmpty(apAccount) Then w &= " and APAccountRef = " & Quoted(Ref("Account", apAccount)("value"))
             For Each e In Query("Bill", w)
-                t.Rows.Add(S(e, "Id"), S(e, "VendorRef.name"), S(e, "DocNumber"), Day(S(e, "TxnDate")), Day(S(e, "DueDate")),
-                           e.Value(Of Decimal)("TotalAmt"), e.Value(Of Decimal)("Balance"), S(e, "PrivateNote"), S(e, "SyncToken"))
+                t.Rows.Add(Txt(e, "Id"), Txt(e, "VendorRef.name"), Txt(e, "DocNumber"), DateOrNull(Txt(e, "TxnDate")), DateOrNull(Txt(e, "DueDate")),
+                           e.Value(Of Decimal)("TotalAmt"), e.Value(Of Decimal)("Balance"), Txt(e, "PrivateNote"), Txt(e, "SyncToken"))
             Next
             Return t
         End Function
 
         Public Overrides Sub GetCompanyInfo(ByRef busRegInfo As CommonStructs.BusinessRegInfo, ByRef addr As Address)
             Dim c = Query("CompanyInfo").First
-            busRegInfo.BusinessName = S(c, "CompanyName")
-            busRegInfo.Email = S(c, "Email.Address")
-            busRegInfo.PhoneNbr = S(c, "PrimaryPhone.FreeFormNumber")
+            busRegInfo.BusinessName = Txt(c, "CompanyName")
+            busRegInfo.Email = Txt(c, "Email.Address")
+            busRegInfo.PhoneNbr = Txt(c, "PrimaryPhone.FreeFormNumber")
             If addr Is Nothing Then addr = New Address
-            addr.SetFullAddress(S(c, "CompanyAddr.Line1"), S(c, "CompanyAddr.Line2"), S(c, "CompanyAddr.City"),
-                                S(c, "CompanyAddr.CountrySubDivisionCode"), S(c, "CompanyAddr.PostalCode"), S(c, "CompanyAddr.Country"))
+            addr.SetFullAddress(Txt(c, "CompanyAddr.Line1"), Txt(c, "CompanyAddr.Line2"), Txt(c, "CompanyAddr.City"),
+                                Txt(c, "CompanyAddr.CountrySubDivisionCode"), Txt(c, "CompanyAddr.PostalCode"), Txt(c, "CompanyAddr.Country"))
         End Sub
 
         ''' <summary>Adds a name; a "Parent:Name" customer becomes a job under its parent.</summary>
@@ -348,7 +348,7 @@ Namespace QuickBooksOnline
         End Function
 
         Private Sub Store(r As ListRow, e As JObject, kind As String)
-            r.ID = S(e, "Id")
+            r.ID = Txt(e, "Id")
             r.FullName = FullOf(e)
             r.Name = r.FullName.Split(":"c).Last
             r.SubLevel = r.FullName.Count(Function(c) c = ":"c)
@@ -378,29 +378,29 @@ Namespace QuickBooksOnline
 #Region "Transactions"
         Public Overrides Function GetCreditCardTransactions(account As String, fromDate As Date, toDate As Date) As BankTransactionsDataTable
             Dim t As New BankTransactionsDataTable
-            Dim acct = Q(Ref("Account", account)("value")), dates = "TxnDate >= " & Q(Dt(fromDate)) & " and TxnDate <= " & Q(Dt(toDate))
+            Dim acct = Quoted(Ref("Account", account)("value")), dates = "TxnDate >= " & Quoted(Dt(fromDate)) & " and TxnDate <= " & Quoted(Dt(toDate))
             For Each e In Query("Purchase", dates & " and PaymentType = 'CreditCard' and AccountRef = " & acct).Concat(
                           Query("BillPayment", dates & " and PayType = 'CreditCard' and CreditCardPayment.CCAccountRef = " & acct))
-                Dim pay = S(e, "PayType") <> "", r = t.NewBankTransactionsRow()
-                Dim lines = If(pay, New List(Of JToken), e("Line").Where(Function(x) S(x, "DetailType").EndsWith("ExpenseLineDetail")).ToList)
-                Dim l = If(lines.Count > 0, lines(0)(S(lines(0), "DetailType")), Nothing)
-                r.TxnID = S(e, "Id")
+                Dim pay = Txt(e, "PayType") <> "", r = t.NewBankTransactionsRow()
+                Dim lines = If(pay, New List(Of JToken), e("Line").Where(Function(x) Txt(x, "DetailType").EndsWith("ExpenseLineDetail")).ToList)
+                Dim l = If(lines.Count > 0, lines(0)(Txt(lines(0), "DetailType")), Nothing)
+                r.TxnID = Txt(e, "Id")
                 r.AcctSoftID = r.TxnID
-                r.EditSequence = S(e, "SyncToken")
-                r.TranDate = Day(S(e, "TxnDate"))
+                r.EditSequence = Txt(e, "SyncToken")
+                r.TranDate = DateOrNull(Txt(e, "TxnDate"))
                 r.Amount = If(e.Value(Of Boolean)("Credit"), 1D, -1D) * e.Value(Of Decimal)("TotalAmt")
                 r.TranType = If(pay, "Bill Payment", If(r.Amount < 0, "Charge", "Credit"))
-                r.Payee = S(e, If(pay, "VendorRef.name", "EntityRef.name"))
-                r.Account = If(pay, "---Bills Applied---", If(lines.Count > 1, "-split-", S(l, "AccountRef.name").Split(":"c).Last))
-                r.ItemRef = S(l, "ItemRef.name")
-                r.Memo = S(e, "PrivateNote")
-                r.RefNo = S(e, "DocNumber")
+                r.Payee = Txt(e, If(pay, "VendorRef.name", "EntityRef.name"))
+                r.Account = If(pay, "---Bills Applied---", If(lines.Count > 1, "-split-", Txt(l, "AccountRef.name").Split(":"c).Last))
+                r.ItemRef = Txt(l, "ItemRef.name")
+                r.Memo = Txt(e, "PrivateNote")
+                r.RefNo = Txt(e, "DocNumber")
                 ' The API has no cleared flag; the extension field ClearedStatus holds it where the service keeps one.
-                r.ClearStatus = If(S(e, "ClearedStatus") = "", "NotCleared", S(e, "ClearedStatus"))
-                r.TranClass = S(l, "ClassRef.name")
-                r.CustomerJob = S(l, "CustomerRef.name")
-                r.Billable = S(l, "BillableStatus") = "Billable"
-                r.Location = S(e, "DepartmentRef.name")
+                r.ClearStatus = If(Txt(e, "ClearedStatus") = "", "NotCleared", Txt(e, "ClearedStatus"))
+                r.TranClass = Txt(l, "ClassRef.name")
+                r.CustomerJob = Txt(l, "CustomerRef.name")
+                r.Billable = Txt(l, "BillableStatus") = "Billable"
+                r.Location = Txt(e, "DepartmentRef.name")
                 r.BankAcct = account
                 r.Status = "QB"
                 t.AddBankTransactionsRow(r)
@@ -446,10 +446,10 @@ Namespace QuickBooksOnline
                                      "DepartmentRef", Ref("Department", tran.Location), "GlobalTaxCalculation", If(vatIncluded, "TaxInclusive", Nothing), "Line", lines))
                     ret = Create("Purchase", common)
                 End If
-                tran.TxnID = S(ret, "Id")
+                tran.TxnID = Txt(ret, "Id")
                 tran.AcctSoftID = tran.TxnID
-                tran.EditSequence = S(ret, "SyncToken")
-                tran.ClearStatus = If(S(ret, "ClearedStatus") = "", "NotCleared", S(ret, "ClearedStatus"))
+                tran.EditSequence = Txt(ret, "SyncToken")
+                tran.ClearStatus = If(Txt(ret, "ClearedStatus") = "", "NotCleared", Txt(ret, "ClearedStatus"))
                 tran.Status = "Imported"
                 tran.Message = ""
             Catch ex As Exception
@@ -463,7 +463,7 @@ Namespace QuickBooksOnline
         Public Overrides Sub SetClearStatus(txnId As String, status As AcctSoftCommon.ClearStatus)
             Dim st = If(status = AcctSoftCommon.ClearStatus.NonCleared, "NotCleared", status.ToString)
             For Each k In {"Purchase", "BillPayment"}
-                Dim e = Query(k, "Id = " & Q(txnId)).FirstOrDefault
+                Dim e = Query(k, "Id = " & Quoted(txnId)).FirstOrDefault
                 If e Is Nothing Then Continue For
                 Create(k, Obj("Id", txnId, "SyncToken", e("SyncToken"), "sparse", True, "ClearedStatus", st))
                 Return

@@ -3,7 +3,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>The dropped-down list: drawn rows of cells; never takes the focus, so typing goes on in the text box.</summary>
     Friend Class DropDownPopup
         Inherits Control
-        Private Const Shown As Integer = 12, Bar As Integer = 12
+        Private Const VisibleRowCount As Integer = 12, ScrollBarWidth As Integer = 12
         Private _rows As New List(Of String())
         Private _widths As Integer() = {}
         Private _headers As String()
@@ -42,7 +42,7 @@ Namespace Infragistics.Win.UltraWinGrid
             If f Is Nothing Then Return
             If Parent IsNot f Then f.Controls.Add(Me)
             Font = anchor.Font
-            Dim h = HeadH + RowH * Math.Max(1, Math.Min(Shown, _rows.Count)) + 2
+            Dim h = HeadH + RowH * Math.Max(1, Math.Min(VisibleRowCount, _rows.Count)) + 2
             Dim p = f.PointToClient(New Point(screenRect.Left, screenRect.Bottom))
             If p.Y + h > f.ClientSize.Height AndAlso p.Y - screenRect.Height - h >= 0 Then p.Y -= screenRect.Height + h
             Bounds = New Rectangle(p, New Size(Math.Max(width, 40), h))
@@ -62,13 +62,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 DrawRow(g, _headers, y, SystemColors.Control, SystemColors.ControlText)
                 y += RowH
             End If
-            For i = _top To Math.Min(_rows.Count, _top + Shown) - 1
+            For i = _top To Math.Min(_rows.Count, _top + VisibleRowCount) - 1
                 DrawRow(g, _rows(i), y, If(i = Index, SystemColors.Highlight, SystemColors.Window), If(i = Index, SystemColors.HighlightText, SystemColors.WindowText))
                 y += RowH
             Next
-            If _rows.Count > Shown Then
+            If _rows.Count > VisibleRowCount Then
                 Dim area = Height - HeadH - 2
-                g.FillRectangle(SystemBrushes.ControlDark, Width - Bar + 3, HeadH + 1 + area * _top \ _rows.Count, Bar - 6, Math.Max(6, area * Shown \ _rows.Count))
+                g.FillRectangle(SystemBrushes.ControlDark, Width - ScrollBarWidth + 3, HeadH + 1 + area * _top \ _rows.Count, ScrollBarWidth - 6, Math.Max(6, area * VisibleRowCount \ _rows.Count))
             End If
             g.DrawRectangle(SystemPens.WindowFrame, 0, 0, Width - 1, Height - 1)
         End Sub
@@ -76,7 +76,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Using b As New SolidBrush(back)
                 g.FillRectangle(b, 1, y, Width - 2, RowH)
             End Using
-            Dim x = 3, right = Width - If(_rows.Count > Shown, Bar, 2)
+            Dim x = 3, right = Width - If(_rows.Count > VisibleRowCount, ScrollBarWidth, 2)
             For c = 0 To cells.Length - 1
                 Dim w = If(c = cells.Length - 1 OrElse c >= _widths.Length, right - x, _widths(c))
                 TextRenderer.DrawText(g, cells(c), Font, New Rectangle(x, y, Math.Max(0, Math.Min(w, right - x) - 3), RowH), fore,
@@ -96,8 +96,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-            If _rows.Count > Shown AndAlso e.X >= Width - Bar Then
-                Scroll(If(e.Y < Height \ 2, -Shown, Shown))
+            If _rows.Count > VisibleRowCount AndAlso e.X >= Width - ScrollBarWidth Then
+                Scroll(If(e.Y < Height \ 2, -VisibleRowCount, VisibleRowCount))
                 Return
             End If
             Dim i = RowAt(e.Y)
@@ -107,14 +107,14 @@ Namespace Infragistics.Win.UltraWinGrid
             Scroll(-3 * Math.Sign(delta))
         End Sub
         Private Overloads Sub Scroll(by As Integer)
-            _top = Math.Max(0, Math.Min(_rows.Count - Shown, _top + by))
+            _top = Math.Max(0, Math.Min(_rows.Count - VisibleRowCount, _top + by))
             Invalidate()
         End Sub
         Private Sub MoveBy(by As Integer)
             If _rows.Count = 0 Then Return
             Index = Math.Max(0, Math.Min(_rows.Count - 1, Index + by))
             If Index < _top Then _top = Index
-            If Index >= _top + Shown Then _top = Index - Shown + 1
+            If Index >= _top + VisibleRowCount Then _top = Index - VisibleRowCount + 1
             Invalidate()
         End Sub
         ''' <summary>Keys while the list is down: arrows and pages move, Enter picks, Escape closes.</summary>
@@ -122,8 +122,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Select Case keys
                 Case Keys.Down : MoveBy(1)
                 Case Keys.Up : MoveBy(-1)
-                Case Keys.PageDown : MoveBy(Shown)
-                Case Keys.PageUp : MoveBy(-Shown)
+                Case Keys.PageDown : MoveBy(VisibleRowCount)
+                Case Keys.PageUp : MoveBy(-VisibleRowCount)
                 Case Keys.Enter
                     If Index < 0 Then Return False
                     Picked?.Invoke(Index)

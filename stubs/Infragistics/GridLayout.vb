@@ -145,7 +145,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim band As New UltraGridBand("", -1)
             copy.Bands.Add(band)
             For Each c In Bands(0).Columns
-                band.Columns.AddCopy(c.Copy())
+                band.Columns.Attach(c.Copy())
             Next
             Return copy
         End Function
@@ -177,7 +177,7 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class UltraGridBand
-        Private _headers As Boolean = True
+        Private _colHeadersVisible As Boolean = True
         Public Sub New(key As String, parentIndex As Integer)
             Me.Key = key
             Columns = New ColumnsCollection(Me)
@@ -190,10 +190,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ReadOnly Property Override As New UltraGridOverride
         Public Property ColHeadersVisible As Boolean
             Get
-                Return _headers
+                Return _colHeadersVisible
             End Get
             Set(value As Boolean)
-                _headers = value
+                _colHeadersVisible = value
                 Changed()
             End Set
         End Property
@@ -238,17 +238,17 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' <summary>Adds an unbound column, whose values each row keeps.</summary>
         Public Function Add(key As String) As UltraGridColumn
             Dim c As New UltraGridColumn(key) With {.Unbound = True}
-            AddCopy(c)
+            Attach(c)
             _band.Changed()
             Return c
         End Function
         Public Sub AddRange(columns As Object())
             For Each c As UltraGridColumn In columns
-                AddCopy(c)
+                Attach(c)
             Next
             _band.Changed()
         End Sub
-        Friend Sub AddCopy(c As UltraGridColumn)
+        Friend Sub Attach(c As UltraGridColumn)
             c.Band = _band
             If Not c.Header.Explicit Then c.Header.Pos = Items.Count
             Items.Add(c)
@@ -269,7 +269,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 If c Is Nothing Then c = New UltraGridColumn(p.Name)
                 c.Prop = p
                 If c.DataType Is Nothing Then c.DataType = p.PropertyType
-                AddCopy(c)
+                Attach(c)
             Next
             For Each c In old.Where(Function(x) x.Unbound)
                 Items.Add(c)
@@ -358,7 +358,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Sub Changed()
             Band?.Changed()
         End Sub
-        Private Sub SetP(Of T)(ByRef field As T, value As T)
+        Private Sub SetAndNotify(Of T)(ByRef field As T, value As T)
             field = value
             Changed()
         End Sub
@@ -367,7 +367,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _hidden
             End Get
             Set(value As Boolean)
-                SetP(_hidden, value)
+                SetAndNotify(_hidden, value)
             End Set
         End Property
         Public Property Width As Integer
@@ -375,7 +375,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _width
             End Get
             Set(value As Integer)
-                SetP(_width, value)
+                SetAndNotify(_width, value)
             End Set
         End Property
         Public Property MinWidth As Integer
@@ -383,7 +383,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _minWidth
             End Get
             Set(value As Integer)
-                SetP(_minWidth, value)
+                SetAndNotify(_minWidth, value)
             End Set
         End Property
         Public Property Format As String
@@ -391,7 +391,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _format
             End Get
             Set(value As String)
-                SetP(_format, value)
+                SetAndNotify(_format, value)
             End Set
         End Property
         Public Property Style As ColumnStyle
@@ -399,7 +399,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _style
             End Get
             Set(value As ColumnStyle)
-                SetP(_style, value)
+                SetAndNotify(_style, value)
             End Set
         End Property
         Public Property ValueList As ValueList
@@ -407,7 +407,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _valueList
             End Get
             Set(value As ValueList)
-                SetP(_valueList, value)
+                SetAndNotify(_valueList, value)
             End Set
         End Property
         ''' <summary>An UltraCombo or UltraDropDown that gives the cells their list.</summary>
@@ -416,7 +416,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _editor
             End Get
             Set(value As Object)
-                SetP(_editor, value)
+                SetAndNotify(_editor, value)
             End Set
         End Property
         Public Property CellActivation As Activation
@@ -424,7 +424,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _activation
             End Get
             Set(value As Activation)
-                SetP(_activation, value)
+                SetAndNotify(_activation, value)
             End Set
         End Property
         Public Property SortIndicator As SortIndicator

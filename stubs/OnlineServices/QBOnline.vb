@@ -290,14 +290,14 @@ Module QBOnline
                     If old Is Nothing Then o("Balance") = o("TotalAmt")
                 Else
                     If o("AccountRef") Is Nothing OrElse o("PaymentType") Is Nothing Then Throw New Fault("2020", "Required param missing: AccountRef, PaymentType")
-                    If o.Value(Of String)("PaymentType") = "CreditCard" Then CreditCard(o.SelectToken("AccountRef.value"))
+                    If o.Value(Of String)("PaymentType") = "CreditCard" Then RequireCreditCardAccount(o.SelectToken("AccountRef.value"))
                     If o("ClearedStatus") Is Nothing Then o("ClearedStatus") = "NotCleared"
                 End If
             Case "BillPayment"
                 If o("VendorRef") Is Nothing OrElse o.Value(Of String)("PayType") <> "CreditCard" OrElse o.SelectToken("CreditCardPayment.CCAccountRef") Is Nothing Then
                     Throw New Fault("2020", "Required param missing: VendorRef, PayType CreditCard, CreditCardPayment.CCAccountRef")
                 End If
-                CreditCard(o.SelectToken("CreditCardPayment.CCAccountRef.value"))
+                RequireCreditCardAccount(o.SelectToken("CreditCardPayment.CCAccountRef.value"))
                 If o("ClearedStatus") Is Nothing Then o("ClearedStatus") = "NotCleared"
                 If old IsNot Nothing Then Return
                 Dim pays = o("Line").Select(Function(l) Tuple.Create(ById("Bill", l.SelectToken("LinkedTxn[0].TxnId")?.ToString), l.Value(Of Decimal)("Amount"))).ToList
@@ -313,7 +313,7 @@ Module QBOnline
         End Select
     End Sub
 
-    Private Sub CreditCard(id As JToken)
+    Private Sub RequireCreditCardAccount(id As JToken)
         If ById("Account", id?.ToString).Value(Of String)("AccountType") <> "Credit Card" Then Throw New Fault("6000", "The account is not a credit card account.")
     End Sub
 #End Region
