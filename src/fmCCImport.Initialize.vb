@@ -257,7 +257,7 @@ Partial Public Class fmCCImport
 
         Catch ex As Exception
 
-            MsgBox("File Import Error" & Chr(13) & "Reason: " & ex.Message, MsgBoxStyle.Exclamation, "Error Message")
+            MsgBox("File Import Error" & vbCr & "Reason: " & ex.Message, MsgBoxStyle.Exclamation, "Error Message")
             Throw ex
         End Try
 

@@ -18,7 +18,7 @@ Public Class fmGSWelcome
             wbGettingStarted.Navigate(AppConfig.GFIConfig.FI_CS_URL & ProductName & "/gsWelcome.aspx?FSPID=" & ZSIFSPID.ToString("0000"))
         Catch ex As Exception
             Logger.log.Error("Getting Started Form->threw exception", ex)
-            MsgBox("Could not navigate to getting page." & Chr(13) & "Error: " & ex.Message, MsgBoxStyle.Critical)
+            MsgBox("Could not navigate to getting page." & vbCr & "Error: " & ex.Message, MsgBoxStyle.Critical)
             CCImportUIProcess.CloseApplication()
         End Try
         
